@@ -1,0 +1,57 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelComponentInSum As Label
+    Friend WithEvents PanelComponentOut As TableLayoutPanel
+    Friend WithEvents PictureOfStock As PictureBox
+    Friend WithEvents PanelComponent As Panel
+    Friend WithEvents LabelComponentMarginOut As Label
+    Friend WithEvents LabelComponentResidualOut As Label
+    Friend WithEvents LabelComponentOutMargin As Label
+    Friend WithEvents LabelComponentOutResidual As Label
+    Friend WithEvents LabelComponentAverageOut As Label
+    Friend WithEvents LabelComponentSumOut As Label
+    Friend WithEvents LabelComponentOutAverage As Label
+    Friend WithEvents LabelComponentOutSum As Label
+    Friend WithEvents LabelRefInternalComponent As Label
+    Friend WithEvents LabelRefExternalComponent As Label
+    Friend WithEvents TextRefInternalComponent As TextBox
+    Friend WithEvents TextBarCodeComponent As TextBox
+    Friend WithEvents TextRefExternalComponent As TextBox
+    Friend WithEvents LabelBarCodeComponent As Label
+    Friend WithEvents TextWarehouseComponent As TextBox
+    Friend WithEvents LabelWarehouseComponent As Label
+    Friend WithEvents LabelCategory2Component As Label
+    Friend WithEvents LabelCategory1Component As Label
+    Friend WithEvents ListCategory2Component As ComboBox
+    Friend WithEvents ListCategory1Component As ComboBox
+    Friend WithEvents GlobalNotesComponent As TextBox
+    Friend WithEvents ToolBarDescription As ToolStrip
+    Friend WithEvents ToolBarComponent As ToolStrip
+    Friend WithEvents ToolBarComponentSplitInvert As ToolStripButton
+    Friend WithEvents ToolBarComponentsSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentSplitRight As ToolStripButton
+    Friend WithEvents ToolBarComponentSplitAmount As ToolStripButton
+    Friend WithEvents ToolBarComponentSplitLeft As ToolStripButton
+    Friend WithEvents ToolBarComponentLabelQuantity As ToolStripLabel
+    Friend WithEvents ToolBarComponentQuantity As ToolStripLabel
+    Friend WithEvents ToolBarComponentsSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentLabelAlertQuantity As ToolStripLabel
+    Friend WithEvents SplitDataTree As System.Windows.Forms.SplitContainer
+    Friend WithEvents ToolBarTreeChange As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolBarTreeChangeColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarTreeChangeIcon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckDateAlertComponent As CheckBox
+    Friend WithEvents DateTimeAlertComponent As DateTimePicker
+    Friend WithEvents TabDatabaseProductsList As TabPage
+    Friend WithEvents TabDatabaseComponentsList As TabPage
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents PanelComponentsHeader As Panel
+    Friend WithEvents PictureComponents As PictureBox
+    Friend WithEvents ToolBarTreeSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentInOption As ToolStripSplitButton
+    Friend WithEvents ToolBarComponentInOptionAmount As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentInOptionDates As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentInOptionNotes As ToolStripMenuItem
+End Class

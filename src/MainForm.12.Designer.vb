@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolBarAllComponentsOptionCategory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsOptionWarehouse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsOptionDateAlert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsExportXML As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsExportExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarComponentInExportExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarComponentOutExportExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolBarAllComponentsAmount As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents SplitContainerComponents As System.Windows.Forms.SplitContainer
+    Friend WithEvents ToolBarComponentsSplitRight As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolBarAllComponentsSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolBarComponentInExportXML As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarComponentOutExportXML As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FileMenuItemImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemImportSTK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarComponentInOptionSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolBarComponentInOptionDeleteAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarComponentOutOptionNotesSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolBarComponentOutOptionDeleteAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChartComponents As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents ToolBarAllComponentsChart As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolBarAllComponentsChartChoice As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ToolBarAllComponentsChartQuantity As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsChartThreshold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsChartAmountResidual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsOptionFrozen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsOptionSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TabComponent As System.Windows.Forms.TabControl
+    Friend WithEvents TabComponentInOut As System.Windows.Forms.TabPage
+    Friend WithEvents TabComponentDescription As System.Windows.Forms.TabPage
+    Friend WithEvents LabelLinkWebComponent As System.Windows.Forms.Label
+    Friend WithEvents LabelLinkFileComponent As System.Windows.Forms.Label
+    Friend WithEvents LabelLinkImageComponent As System.Windows.Forms.Label
+    Friend WithEvents ButtonComponentSelectImage As System.Windows.Forms.Button
+    Friend WithEvents TextLinkWebComponent As System.Windows.Forms.TextBox
+    Friend WithEvents TextLinkFileComponent As System.Windows.Forms.TextBox
+    Friend WithEvents TextLinkImageComponent As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonComponentSelectFile As System.Windows.Forms.Button
+    Friend WithEvents ToolBarDescriptionLinkImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolBarDescriptionLinkFile As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolBarDescriptionLinkWeb As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonComponentInserContent As System.Windows.Forms.Button
+    Friend WithEvents ToolBarComponentsSeparator3 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,56 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolBarComponentChartChoiceDateChanged As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentChartChoiceDateInOut As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceIn As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceInQuantity As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceInCost As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceInAverage As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceOut As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceOutQuantity As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceOutCost As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceOutAverage As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentChartChoiceDateMonth As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceInSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentChartChoiceInDisplay As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceOutSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentChartChoiceOutDisplay As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentChartChoiceSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentChartChoice3D As ToolStripMenuItem
+    Friend WithEvents LabelMarginComponent As Label
+    Friend WithEvents TextMarginComponent As TextBox
+    Friend WithEvents LabelMarginComponentPercent As Label
+    Friend WithEvents LabelDateInfoOpen As Label
+    Friend WithEvents LabelApplicationInfo As Label
+    Friend WithEvents ToolBarComponentChartChoiceLine As ToolStripMenuItem
+    Friend WithEvents ToolBarAllComponentsChartSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolBarAllComponentsChart3D As ToolStripMenuItem
+    Friend WithEvents ToolBarComponentDetailsSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolBarComponentDetailsOpened As ToolStripLabel
+    Friend WithEvents ToolBarComponentsSplitLeft As ToolStripButton
+    Friend WithEvents ColumnComponentsID As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsName As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsBarCode As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsQuantity As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsThreshold As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsWharehouse As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsRefInternal As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsRefExternal As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsAlertDate As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsInputSum As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsOutputSum As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsResidual As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsMargin As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsCategory1 As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsCategory2 As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsChanged As DataGridViewTextBoxColumn
+    Friend WithEvents ColumnComponentsIcon As DataGridViewTextBoxColumn
+    Friend WithEvents ColInId As DataGridViewTextBoxColumn
+    Friend WithEvents ColQuantityIn As DataGridViewTextBoxColumn
+    Friend WithEvents ColEntryIn As DataGridViewTextBoxColumn
+    Friend WithEvents ColReasonIn As DataGridViewTextBoxColumn
+    Friend WithEvents ColSupplierIn As DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,51 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents SplitMainForm As System.Windows.Forms.SplitContainer
+    Friend WithEvents TreeViewData As System.Windows.Forms.TreeView
+    Friend WithEvents ToolBarTree As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolBarTreeDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabDatabase As ControlTabLess.TabLessControl
+    Friend WithEvents TabDatabaseAbout As System.Windows.Forms.TabPage
+    Friend WithEvents TabDatabaseInformation As System.Windows.Forms.TabPage
+    Friend WithEvents TabDatabaseProperties As System.Windows.Forms.TabPage
+    Friend WithEvents TabDatabaseOptions As System.Windows.Forms.TabPage
+    Friend WithEvents TabDatabaseStatistics As System.Windows.Forms.TabPage
+    Friend WithEvents TabDatabaseProduct As System.Windows.Forms.TabPage
+    Friend WithEvents TabDatabaseComponent As System.Windows.Forms.TabPage
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetWeb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpMenuItemInternetBlog As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetYouTube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetTwitter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpMenuItemInternetDonate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpMenuOpinion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemInternetKey As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpMenuItemSystem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemManual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItemAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayMenuItemMainIcon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayMenuItemStockIcon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayMenuItemSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DisplayMenuItemLanguage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayMenuItemLanguageInit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisplayMenuItemSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DisplayMenuItemListLanguage As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemMerge As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItemSep2 As ToolStripSeparator
+    Friend WithEvents FileMenuItemSave As ToolStripMenuItem
+    Friend WithEvents FileMenuItemSaveUnder As ToolStripMenuItem
+    Friend WithEvents FileMenuItemSep3 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,52 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FileMenuRecentFile1 As ToolStripMenuItem
+    Friend WithEvents FileMenuRecentFile2 As ToolStripMenuItem
+    Friend WithEvents FileMenuRecentFile3 As ToolStripMenuItem
+    Friend WithEvents FileMenuRecentFile4 As ToolStripMenuItem
+    Friend WithEvents FileMenuRecentFile5 As ToolStripMenuItem
+    Friend WithEvents FileMenuSepRecentFile As ToolStripSeparator
+    Friend WithEvents FileMenuItemExit As ToolStripMenuItem
+    Friend WithEvents ToolMain As ToolStrip
+    Friend WithEvents ToolMainExit As ToolStripButton
+    Friend WithEvents ToolMainSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolMainNew As ToolStripButton
+    Friend WithEvents ToolMainOpen As ToolStripButton
+    Friend WithEvents ToolMainClose As ToolStripButton
+    Friend WithEvents ToolMainSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolMainSaveUnder As ToolStripButton
+    Friend WithEvents ToolMainSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolMainInformation As ToolStripButton
+    Friend WithEvents ToolMainAbout As ToolStripButton
+    Friend WithEvents ToolMainSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolMainRelease As ToolStripButton
+    Friend WithEvents ToolBarTreeAdd As ToolStripButton
+    Friend WithEvents StatusMain As StatusStrip
+    Friend WithEvents ButtonStatusAlert As ToolStripDropDownButton
+    Friend WithEvents ButtonStatusError As ToolStripStatusLabel
+    Friend WithEvents ButtonStatusTrace As ToolStripDropDownButton
+    Friend WithEvents ButtonStatusOpenLastFile As ToolStripMenuItem
+    Friend WithEvents ButtonStatusMyDocuments As ToolStripMenuItem
+    Friend WithEvents ButtonStatusSeparator As ToolStripMenuItem
+    Friend WithEvents ButtonStatusOptionSeparator1 As ToolStripSeparator
+    Friend WithEvents ButtonStatusClearClipboard As ToolStripMenuItem
+    Friend WithEvents ButtonStatusTraceActivate As ToolStripMenuItem
+    Friend WithEvents ButtonStatusTraceDisplay As ToolStripMenuItem
+    Friend WithEvents ButtonStatusOptionSeparator2 As ToolStripSeparator
+    Friend WithEvents ButtonStatusBrowser As ToolStripMenuItem
+    Friend WithEvents ButtonStatusCheckRelease As ToolStripMenuItem
+    Friend WithEvents LabelStatusInfo As ToolStripStatusLabel
+    Friend WithEvents LabelStatusDir As ToolStripStatusLabel
+    Friend WithEvents ToolTipLanguage As ToolTip
+    Friend WithEvents TimerNewVersion As Timer
+    Friend WithEvents ImageListTree As ImageList
+    Friend WithEvents ButtonInfoDonation As Button
+    Friend WithEvents ButtonInfoInfo As Button
+    Friend WithEvents ButtonInfoVersion As Button
+    Friend WithEvents ButtonInfoHelp As Button
+    Friend WithEvents PictureInfo As PictureBox
+    Friend WithEvents PanelAboutHeader As Panel
+    Friend WithEvents LabelNewRelease As Label
+    Friend WithEvents PictureApplication As PictureBox
+End Class
