@@ -8,14 +8,7 @@ Partial Public Class MainForm
 
 #Region "Global properties"
 
-    Private Property LogActivity As Boolean
-    Private Property DefaultDatabase As String
-    Private Property DefaultMainDir As String
-    Private Property DefaultPassword As String
 
-    Private Property StopTimer As Boolean
-    Private Property DefaultListCategory1 As List(Of String) ' List of suggests for categorie1 value
-    Private Property DefaultListCategory2 As List(Of String) ' List of suggests for categorie2 value
 
 #End Region
 

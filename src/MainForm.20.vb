@@ -42,14 +42,9 @@ Partial Class MainForm
 
 #Region "Properties"
 
-    Private Property LogActivity As Boolean
 
-    Private Property DefaultDatabase As String
-    Private Property DefaultMainDir As String
 
-    Private Property TheFormName As String
 
-    Private Property StopTimer As Boolean
 
 #End Region
 

@@ -10,15 +10,10 @@ Partial Public Class MainForm
     'Required by the Windows Form Designer
 
     ' Database file & password
-    Private Property DefaultDatabase As String
-    Private Property DefaultPassword As String
 
     ' Form Id & Main label name
-    Private Property TheFormName As String
 
     ' Category lists
-    Private Property DefaultListCategory1 As List(Of String)
-    Private Property DefaultListCategory2 As List(Of String)
 
 #End Region
 

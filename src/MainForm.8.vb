@@ -31,7 +31,7 @@ Partial Public Class MainForm
                     ' result.
                     Dim colID As String = ColumnComponentsID.Name
 
-                    searchDialog.set_theGrid(False, DataGridComponents)
+                    searchDialog.theGrid(False) = DataGridComponents
                     searchDialog.theIdCol = colID
 
                     If (searchDialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
