@@ -175,7 +175,7 @@ Partial Public Class MainForm
             ' reads it back under that same culture.
             ToolBarComponentDetailsOpened.Tag = Format(Now, Application.CurrentCulture.DateTimeFormat.FullDateTimePattern)
             ToolBarComponentDetailsOpened.Text = CDate(ToolBarComponentDetailsOpened.Tag).ToShortDateString
-            If Not SQLiteData.SetSQListValuesUpdate(DefaultDatabase, DefaultPassword, TableComponents, ColOpened, ToolBarComponentDetailsOpened.Tag.ToString, Nothing, Nothing) Then
+            If Not SQLiteData.SetSQListValuesUpdate(DefaultDatabase, DefaultPassword, TableComponents, ColOpened, ToolBarComponentDetailsOpened.Tag.ToString, ComponentID, recordID) Then
                 ErrorListMgnt.AddError("StockPosition- setting component opened date operation failed.|" & DefaultDatabase, False, False, True)
             End If
 

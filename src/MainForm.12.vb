@@ -290,8 +290,6 @@ Partial Public Class MainForm
         Catch ex As Exception : ErrorListMgnt.AddError("StockPosition- closing SQLite database operation failed.|" & ex.Message)
         End Try
     End Sub
-    Private Sub ToolMainSaveUnder_Click(sender As Object, e As EventArgs) Handles ToolMainSaveUnder.Click
-    End Sub
     Private Sub ToolMainDonate_Click(sender As Object, e As EventArgs) Handles ToolMainDonate.Click
         Try
             System.Diagnostics.Process.Start("https://" & LanguageMgnt.GetMessage(100) & cWebProgramSite & "licence.html#donate")

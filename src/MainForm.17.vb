@@ -51,8 +51,9 @@ Partial Public Class MainForm
 
             If DataGridComponentIn.RowCount <= 0 Then Exit Sub
 
-            ' Delete-all is refused while output entries exist for the component.
-            If DataGridComponentOut.RowCount > 0 Then
+            ' Delete-all is refused while output entries exist for the component; the row for a new
+            ' entry is not one.
+            If DataGridComponentOut.Rows.Cast(Of DataGridViewRow)().Any(Function(r) Not r.IsNewRow) Then
                 DialogMgnt.DialogMessage(LanguageMgnt.GetFormMessage(TheFormName, 42), ToolBarComponentInOptionDeleteAll.Text.Replace("&", ""))
                 Exit Sub
             End If
@@ -341,9 +342,8 @@ Partial Public Class MainForm
         Try
 
             ' The row index is recorded only when the edited text differs from the stored value; a
-            ' cell with no stored value counts as changed. The marker holds only one row, and each
-            ' validated cell overwrites it.
-            CellInputChanged = -1
+            ' cell with no stored value counts as changed. The marker holds only one row; saving the
+            ' row clears it.
             If DataGridComponentIn.Rows(e.RowIndex).IsNewRow Then Exit Sub
             If DataGridComponentIn.Rows(e.RowIndex).Cells(e.ColumnIndex).Value IsNot Nothing Then
                 If DataGridComponentIn.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString = e.FormattedValue.ToString Then Exit Sub

@@ -187,10 +187,8 @@ Partial Public Class MainForm
 
     Private Sub DataGridComponentOut_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles DataGridComponentOut.CellValidating
         Try
-            ' The flag is cleared at every cell validation. It is set to the row index only when
-            ' the formatted text differs from the stored value, and a Nothing stored value counts
-            ' as a change.
-            CellOutputChanged = -1
+            ' The flag is set to the row index only when the formatted text differs from the stored
+            ' value, and a Nothing stored value counts as a change. Saving the row clears it.
             If DataGridComponentOut.Rows(e.RowIndex).IsNewRow Then Exit Sub
             If Not DataGridComponentOut.Rows(e.RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then
                 If DataGridComponentOut.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString = e.FormattedValue.ToString Then Exit Sub

@@ -250,10 +250,10 @@ Partial Public Class MainForm
             ' Icon or Color fields
             vDico.Add(ColIcon, theIcon)
             vDico.Add(ColColor, theColor)
-            ' Option flags are joined with "]|[": four flags for input and three for output, with
+            ' Option flags are joined with "]|[": five flags for input and four for output, with
             ' only the second flag True in each. Readers depend on this position order.
-            vDico.Add(ColInputOptions, "False]|[True]|[False]|[False")
-            vDico.Add(ColOutputOptions, "False]|[True]|[False")
+            vDico.Add(ColInputOptions, "False]|[True]|[False]|[False]|[False")
+            vDico.Add(ColOutputOptions, "False]|[True]|[False]|[False")
 
             If Not SQLiteData.SetSQListValues(DefaultDatabase, DefaultPassword, TableComponents, vDico) Then
                 ' On a failed write the generated id is discarded so callers do not use an id that

@@ -625,6 +625,7 @@ Partial Class MainForm
         '
         'LabelStatusInfo
         '
+        Me.LabelStatusInfo.DoubleClickEnabled = True
         Me.LabelStatusInfo.Image = My.Resources.Resources.Comment
         Me.LabelStatusInfo.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.LabelStatusInfo.Name = "LabelStatusInfo"

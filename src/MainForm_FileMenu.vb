@@ -207,12 +207,12 @@ Partial Public Class MainForm
                             If IsDate(theDataRowImported(5).ToString) Then
                                 theComponentValues.SetValue(theDataRowImported(5).ToString, 2)
                             End If
-                            theComponentValues.SetValue("", 4)
+                            theComponentValues.SetValue("", 3)
                             If InStr(theDataRowImported(15).ToString, "]|[") > 0 AndAlso
                                IsDate(Split(theDataRowImported(15).ToString, "]|[")(2)) Then
-                                theComponentValues.SetValue(Split(theDataRowImported(15).ToString, "]|[")(2), 4)
+                                theComponentValues.SetValue(Split(theDataRowImported(15).ToString, "]|[")(2), 3)
                             End If
-                            theComponentValues.SetValue(theDataRowImported(6).ToString, 3)
+                            theComponentValues.SetValue(theDataRowImported(6).ToString, 4)
                             theComponentValues.SetValue(theDataRowImported(8).ToString, 5)
                             theComponentValues.SetValue(theDataRowImported(9).ToString, 6)
                             theComponentValues.SetValue("0", 7)
@@ -371,7 +371,7 @@ Partial Public Class MainForm
     Private Sub FileMenuItemSave_Click(sender As Object, e As EventArgs) Handles FileMenuItemSave.Click
 
     End Sub
-    Private Sub FileMenuItemSaveUnder_Click(sender As Object, e As EventArgs) Handles FileMenuItemSaveUnder.Click
+    Private Sub FileMenuItemSaveUnder_Click(sender As Object, e As EventArgs) Handles FileMenuItemSaveUnder.Click, ToolMainSaveUnder.Click
 
         StopTimer = True
         Dim NewFile As String = Nothing
