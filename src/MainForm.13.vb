@@ -162,7 +162,7 @@ Partial Public Class MainForm
     ' Toolbar search an item - from tree view
     ' --------------------------------------------------------
     Private Sub ToolBarTreeSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBarTreeSearch.Click
-        Dim theDialogSearch As DialogSearch = Nothing
+        Dim theDialogSearch As SearchDB = Nothing
         Dim theListDouble As DialogListDouble = Nothing
         Try
             ' Search only applies to a product or component folder that has children.
@@ -179,7 +179,7 @@ Partial Public Class MainForm
             ' -------------------------------------------------------------------
 
             ' - allocate search dialog
-            theDialogSearch = New DialogSearch(LanguageMgnt.GetFormMessage(TheFormName, 35, Nothing, False), LogActivity, False)
+            theDialogSearch = New SearchDB(LanguageMgnt.GetFormMessage(TheFormName, 35, Nothing, False), LogActivity, False)
             If theDialogSearch Is Nothing Then
                 ErrorListMgnt.AddError("StockPosition- allocating search dialog operation failed.", True, False, True, True, LogEventManagement.TypeOfLog.Error)
                 Exit Sub

@@ -37,6 +37,15 @@ Public Class SearchDB
         End Set
     End Property
 
+    ''' <summary>
+    ''' Texts of the checked search zones.
+    ''' </summary>
+    Public ReadOnly Property selectedList() As List(Of String)
+        Get
+            Return ListIncludedSearch.CheckedItems.Cast(Of Object).Select(Function(item) item.ToString()).ToList()
+        End Get
+    End Property
+
 #End Region
 
 #Region "Private Methods"
@@ -89,6 +98,14 @@ Public Class SearchDB
             ErrorListMgnt.AddError("SearchDB- allocating window dialog operation failed.|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Same dialog, with theInfo shown as the search hint in place of LabelInfoSearch's text.
+    ''' </summary>
+    Public Sub New(ByVal theInfo As String, ByVal traceActivity As Boolean, ByVal forceLabels As Boolean)
+        Me.New(traceActivity, forceLabels)
+        If Len(theInfo) > 0 Then LabelInfoSearch.Text = theInfo
     End Sub
 
 #End Region
