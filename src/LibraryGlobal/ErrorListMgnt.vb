@@ -42,7 +42,7 @@ Namespace Global.LibraryGlobal
                         theForm.StartPosition = FormStartPosition.CenterParent
                         Dim theView As New ListView() With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True}
                         For Each col As String In {"Date", "Type", "Error", "Detail"}
-                            theView.Columns.Add(col, If(col = "Error" Or col = "Detail", 250, 110))
+                            theView.Columns.Add(col, If(col = "Error" Or col = "Detail", 250, 130))
                         Next
                         SyncLock entries
                             For Each anEntry As String() In entries

@@ -57,7 +57,11 @@ Namespace Global.LibraryGlobal
                         thePanel.Controls.Add(New Label With {.Text = theTarget & If(isKey(theTarget), " *", ""), .AutoSize = True, .Anchor = AnchorStyles.Left})
                         theBoxes.Add(New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 220})
                         thePanel.Controls.Add(theBoxes.Last)
+                        thePanel.RowStyles.Add(New RowStyle(SizeType.AutoSize))
                     Next
+                    ' A last empty row takes the free space, so the rows stay packed at the top.
+                    thePanel.RowStyles.Add(New RowStyle(SizeType.Percent, 100))
+                    thePanel.RowCount = theTargets.Count + 1
                     AddHandler theSeparatorBox.SelectedIndexChanged,
                         Sub()
                             Dim theHeaders As String() = ReadCsv(theFirstLine, theSeparators(theSeparatorBox.SelectedIndex))(0)

@@ -87,7 +87,7 @@ Namespace Global.LibraryGlobal
                     theForm.StartPosition = FormStartPosition.CenterParent
                     Dim theView As New ListView() With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True}
                     For Each col As String In {"Date", "Type", "Source", "Message"}
-                        theView.Columns.Add(col, If(col = "Message", 420, 110))
+                        theView.Columns.Add(col, If(col = "Message", 420, 130))
                     Next
                     SyncLock logLock
                         If logDoc IsNot Nothing Then

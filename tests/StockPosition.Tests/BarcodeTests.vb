@@ -55,4 +55,37 @@ Public Class BarcodeTests
         End Using
     End Sub
 
+    ''' <summary>Save As, answered with a PNG path, writes a PNG holding the bars.</summary>
+    <Fact>
+    Public Sub SaveAsWritesThePngOfTheBarcode()
+        Using form = NewForm()
+            Dim target As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "code.png")
+            form.TreeViewData.Nodes.Add(New TreeNode("Blue Widget") With {.ImageKey = "Option"})
+            form.TreeViewData.SelectedNode = form.TreeViewData.Nodes(0)
+            form.TextBarCodeComponent.Text = "400638133393"
+            form.TextBarCodeComponent.Tag = "EAN-13"
+
+            ' The file dialog is modal: a timer types the path into it and accepts it.
+            Dim answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog As Form In Application.OpenForms
+                                            If dialog Is form OrElse dialog.AcceptButton Is Nothing Then Continue For
+                                            answer.Stop()
+                                            Dim names = dialog.Controls.OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                            names.First().Text = target
+                                            dialog.AcceptButton.PerformClick()
+                                            Exit For
+                                        Next
+                                    End Sub
+            answer.Start()
+            CallPrivate(form, "ToolBarBarCodeTypeSaveAs_Click", Nothing, EventArgs.Empty)
+            answer.Dispose()
+
+            Using saved = Image.FromFile(target)
+                Assert.Equal(Imaging.ImageFormat.Png, saved.RawFormat)
+                Assert.True(DarkPixels(saved) > 0)
+            End Using
+        End Using
+    End Sub
+
 End Class
