@@ -70,6 +70,7 @@ Namespace Global.LibraryGlobal
             Controls.Add(theBar)
             ' Enter searches; OK or a double-click takes the result row.
             AcceptButton = searchButton
+            ActiveControl = searchText
             AddHandler searchButton.Click, Sub() Search()
             AddHandler DataGVresult.CellDoubleClick, Sub(s, e) If e.RowIndex >= 0 Then DialogResult = DialogResult.OK
             AddHandler FormClosing, Sub() selectIndex = If(DialogResult = DialogResult.OK AndAlso DataGVresult.SelectedRows.Count > 0, DataGVresult.SelectedRows(0).Index, -1)

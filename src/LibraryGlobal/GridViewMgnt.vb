@@ -168,7 +168,7 @@ Namespace Global.LibraryGlobal
                 Next
                 Dim theSheetName As String = New String(theFileTitle.Where(Function(c) ":\/?*[]".IndexOf(c) < 0).ToArray)
                 Dim theDoc As New XDocument(New XProcessingInstruction("mso-application", "progid=""Excel.Sheet"""),
-                    New XElement(ss + "Workbook", New XAttribute(XNamespace.Xmlns + "ss", ss), theStyles,
+                    New XElement(ss + "Workbook", New XAttribute(XNamespace.Xmlns + "ss", ss), New XAttribute("xmlns", ss), theStyles,
                         New XElement(ss + "Worksheet", New XAttribute(ss + "Name", If(theSheetName.Length > 0, Left(theSheetName, 31), "Sheet1")), theTable)))
                 theDoc.Save(theFile)
                 Return True

@@ -63,9 +63,15 @@ Public Module TestSupport
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    ''' <summary>Clicks the dialog's button whose text, without its &amp;, is the one given.</summary>
+    ''' <summary>
+    ''' Clicks the dialog's button whose text, without its &amp;, is the one given; a dialog without
+    ''' it is closed, so that a test meeting another dialog than it expects fails instead of hanging.
+    ''' </summary>
     Public Function Press(buttonText As String) As Action(Of Form)
-        Return Sub(theDialog) AllControls(theDialog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
+        Return Sub(theDialog)
+                   Dim theButton As Button = AllControls(theDialog).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = buttonText)
+                   If theButton Is Nothing Then theDialog.Close() Else theButton.PerformClick()
+               End Sub
     End Function
 
     ''' <summary>Types a path into an open or save file dialog and accepts it.</summary>

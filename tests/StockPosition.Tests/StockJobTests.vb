@@ -1,0 +1,138 @@
+Imports LibrarySQLite
+
+''' <summary>
+''' The stock jobs run from the window on a database made with File > New: add a component, record
+''' inputs and outputs in its grids, edit and delete them, save its details, import STK rows.
+''' </summary>
+Public Class StockJobTests
+
+    Private form As StockPosition.MainForm
+    Private db As String
+
+    ''' <summary>A new database without password holding one component, added from the tree and selected.</summary>
+    Private Function AddComponent(theName As String) As String
+        db = Path.Combine(FreshStart(), "stock.db")
+        form = StartMainForm()
+        Answer(ChooseFile(db), Press("OK"))
+        Assert.True(CallPrivate(form, "BuildNewDatabase"))
+        Dim tree As TreeView = GetPrivate(form, "TreeViewData")
+        tree.SelectedNode = LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0))
+        Answer(Sub(theDialog)
+                   AllControls(theDialog).OfType(Of TextBox)().First().Text = theName
+                   Press("OK")(theDialog)
+               End Sub)
+        CType(GetPrivate(form, "ToolBarTreeAdd"), ToolStripItem).PerformClick()
+        Assert.Equal(theName, tree.SelectedNode.Text)
+        Return tree.SelectedNode.Tag.ToString()
+    End Function
+
+    Private Function Grid(name As String) As DataGridView
+        Return GetPrivate(form, name)
+    End Function
+
+    ''' <summary>Types theText into a cell as a user does, then moves to another cell of the same row.</summary>
+    Private Shared Sub TypeCell(theGrid As DataGridView, row As Integer, column As Integer, theText As String)
+        theGrid.CurrentCell = theGrid.Rows(row).Cells(column)
+        theGrid.BeginEdit(True)
+        theGrid.EditingControl.Text = theText
+        theGrid.NotifyCurrentCellDirty(True)
+        theGrid.CurrentCell = theGrid.Rows(row).Cells(If(column = 1, 2, 1))
+    End Sub
+
+    ''' <summary>Leaves the current row for the row of a new entry.</summary>
+    Private Shared Sub LeaveRow(theGrid As DataGridView)
+        theGrid.CurrentCell = theGrid.Rows(theGrid.NewRowIndex).Cells(1)
+    End Sub
+
+    Private Function Stored(table As String, columns As String, id As String) As List(Of String)
+        Return SQLiteData.GetSQLiteColumnContentList(db, Nothing, table, columns, "componentid", id).Values.Select(Function(r) String.Join("|", r)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub NewComponentShowsItsStockAndRecordsTypedRows()
+        Dim id As String = AddComponent("Bolt")
+        Try
+            ' The component made by Add shows its grids and counters (five input and four output flags).
+            Assert.True(CallPrivate(form, "DisplayComponentContent", id))
+            Dim inputs As DataGridView = Grid("DataGridComponentIn"), outputs As DataGridView = Grid("DataGridComponentOut")
+            TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
+            TypeCell(outputs, 0, 1, "2") : LeaveRow(outputs)
+
+            Assert.Equal({"5"}, Stored("ComponentsIn", "quantity", id))
+            Assert.Equal({"2"}, Stored("ComponentsOut", "quantity", id))
+            Assert.Equal(" #1", CType(GetPrivate(form, "ToolBarComponentInRecords"), ToolStripItem).Text)
+            Assert.Equal(" #1", CType(GetPrivate(form, "ToolBarComponentOutRecords"), ToolStripItem).Text)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditedRowIsSavedWhenLeftFromAnotherCell()
+        Dim id As String = AddComponent("Nut")
+        Try
+            Dim inputs As DataGridView = Grid("DataGridComponentIn")
+            TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
+            ' The quantity is changed, then the row is left from the date cell, left as it was.
+            TypeCell(inputs, 0, 1, "7") : LeaveRow(inputs)
+
+            Assert.Equal({"7"}, Stored("ComponentsIn", "quantity", id))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AllInputsOfAComponentWithoutOutputsAreDeleted()
+        Dim id As String = AddComponent("Washer")
+        Try
+            Dim inputs As DataGridView = Grid("DataGridComponentIn")
+            TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
+            TypeCell(inputs, 1, 1, "3") : LeaveRow(inputs)
+            Assert.Equal(2, Stored("ComponentsIn", "quantity", id).Count)
+
+            Answer(Press("Yes"))
+            CType(GetPrivate(form, "ToolBarComponentInOptionDeleteAll"), ToolStripItem).PerformClick()
+
+            Assert.Empty(Stored("ComponentsIn", "quantity", id))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DetailsOfAComponentWithoutBarcodeAreSaved()
+        Dim id As String = AddComponent("Screw")
+        Try
+            CType(GetPrivate(form, "TextRefInternalComponent"), TextBox).Text = "REF-1"
+            CType(GetPrivate(form, "ToolBarComponentDetailsSave"), ToolStripItem).PerformClick()
+
+            Assert.Equal({"]|[EAN-13|REF-1"}, Stored("Components", "barcode,refinternal", id))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StkImportPutsEachOutputValueInItsColumn()
+        Dim id As String = AddComponent("Bolt")
+        Try
+            ' Columns: messages 60 to 76 (domain, record type, reference, place, quantity, date, reason, ...).
+            Dim header As String = String.Join(";", Enumerable.Range(60, 17).Select(Function(n) LibraryGlobal.LanguageMgnt.GetFormMessage("MainForm", n)))
+            Dim csv As String = Path.Combine(Path.GetDirectoryName(db), "stk.csv")
+            File.WriteAllLines(csv, {header,
+                                     "Bolt;-1;;;5;2026-01-05;Bought;Shop;;10;;;;;;;",
+                                     "Bolt;0;;;2;2026-01-06;Used;;Workshop;0;;;;;;x]|[y]|[2026-02-01;"})
+            Answer(ChooseFile(csv), Press("OK"))
+            CType(GetPrivate(form, "FileMenuItemImportSTK"), ToolStripItem).PerformClick()
+
+            Assert.Equal({"5|Bought|Shop"}, Stored("ComponentsIn", "quantity,reason,supplier", id))
+            Dim output As String() = Stored("ComponentsOut", "quantity,autoout,reason,consumer", id).Single().Split("|"c)
+            Assert.Equal({"2", "Used", "Workshop"}, {output(0), output(2), output(3)})
+            Assert.True(IsDate(output(1)))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+End Class
