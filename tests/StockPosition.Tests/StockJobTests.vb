@@ -9,12 +9,17 @@ Public Class StockJobTests
     Private form As StockPosition.MainForm
     Private db As String
 
-    ''' <summary>A new database without password holding one component, added from the tree and selected.</summary>
-    Private Function AddComponent(theName As String) As String
+    ''' <summary>A new database without password, made with File > New in a new main window.</summary>
+    Private Sub NewDatabase()
         db = Path.Combine(FreshStart(), "stock.db")
         form = StartMainForm()
         Answer(ChooseFile(db), Press("OK"))
         Assert.True(CallPrivate(form, "BuildNewDatabase"))
+    End Sub
+
+    ''' <summary>Adds a component from the tree's Add button (making the database first); it is then selected and shown.</summary>
+    Private Function AddComponent(theName As String) As String
+        If form Is Nothing Then NewDatabase()
         Dim tree As TreeView = GetPrivate(form, "TreeViewData")
         tree.SelectedNode = LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0))
         Answer(Sub(theDialog)
@@ -73,10 +78,17 @@ Public Class StockJobTests
         Try
             Dim inputs As DataGridView = Grid("DataGridComponentIn")
             TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
-            ' The quantity is changed, then the row is left from the date cell, left as it was.
-            TypeCell(inputs, 0, 1, "7") : LeaveRow(inputs)
+            ' The quantity is changed, then the reason cell is edited without a change and the row
+            ' is left.
+            TypeCell(inputs, 0, 1, "7")
+            TypeCell(inputs, 0, 3, inputs.Rows(0).Cells(3).Value.ToString()) : LeaveRow(inputs)
+            Dim outputs As DataGridView = Grid("DataGridComponentOut")
+            TypeCell(outputs, 0, 1, "2") : LeaveRow(outputs)
+            TypeCell(outputs, 0, 1, "1")
+            TypeCell(outputs, 0, 4, outputs.Rows(0).Cells(4).Value.ToString()) : LeaveRow(outputs)
 
             Assert.Equal({"7"}, Stored("ComponentsIn", "quantity", id))
+            Assert.Equal({"1"}, Stored("ComponentsOut", "quantity", id))
         Finally
             form.Dispose()
         End Try
@@ -130,6 +142,62 @@ Public Class StockJobTests
             Dim output As String() = Stored("ComponentsOut", "quantity,autoout,reason,consumer", id).Single().Split("|"c)
             Assert.Equal({"2", "Used", "Workshop"}, {output(0), output(2), output(3)})
             Assert.True(IsDate(output(1)))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShowingAComponentStampsOnlyItsOwnOpenedDate()
+        Dim first As String = AddComponent("Bolt")
+        Dim before As List(Of String) = Stored("Components", "opened", first)
+        Threading.Thread.Sleep(1100)
+        Try
+            AddComponent("Nut")
+            Assert.Equal(before, Stored("Components", "opened", first))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarSaveAsCopiesTheDatabaseAndOpensTheCopy()
+        Dim id As String = AddComponent("Bolt")
+        Dim copy As String = Path.Combine(Path.GetDirectoryName(db), "copy.db")
+        Try
+            Answer(ChooseFile(copy))
+            CType(GetPrivate(form, "ToolMainSaveUnder"), ToolStripItem).PerformClick()
+
+            Assert.Equal(copy, GetPrivate(form, "DefaultDatabase"))
+            Assert.Equal("Bolt", SQLiteData.GetSQLiteColumnContent(copy, Nothing, "Components", "namelabel", "componentid", id)(1))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOnTheStatusTextShowsIt()
+        FreshStart()
+        form = StartMainForm()
+        Try
+            Dim status As ToolStripItem = GetPrivate(form, "LabelStatusInfo")
+            status.Text = "Import done"
+            Dim shown As String = Nothing
+            Answer(Sub(theDialog)
+                       ' Mono's message box draws its text itself and keeps it in a private field.
+                       shown = String.Join(" ", theDialog.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(f) TryCast(f.GetValue(theDialog), String)))
+                       Press("OK")(theDialog)
+                   End Sub)
+            ' A user's double click: the pointer over the item, then two presses.
+            Dim strip As Control = status.Owner
+            Dim at As Point = New Point(status.Bounds.X + 2, status.Bounds.Y + 2)
+            CallPrivate(strip, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, at.X, at.Y, 0))
+            For Each clicks As Integer In {1, 2}
+                CallPrivate(strip, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, clicks, at.X, at.Y, 0))
+                CallPrivate(strip, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, clicks, at.X, at.Y, 0))
+            Next
+
+            Assert.Contains("Import done", shown)
         Finally
             form.Dispose()
         End Try
