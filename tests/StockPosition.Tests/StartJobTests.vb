@@ -1,0 +1,99 @@
+Imports LibraryGlobal
+
+''' <summary>
+''' The start jobs run from the window: the constructor's preferences, logs, language and licence;
+''' preferences read back at the next start; the log viewer and error list opened from the status bar.
+''' </summary>
+Public Class StartJobTests
+
+    Private Shared Function Item(form As Form, name As String) As ToolStripMenuItem
+        Return GetPrivate(form, name)
+    End Function
+
+    ''' <summary>The texts of the list in the dialog, one line a row.</summary>
+    Private Shared Function Rows(theDialog As Form) As List(Of String)
+        Return AllControls(theDialog).OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().
+            Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToList()
+    End Function
+
+    <Fact>
+    Public Sub StartLoadsPrefsLogsLanguageAndRefusesTheLicenceWithoutError()
+        FreshStart()
+        ' A licence file is read and, accepting no key, refused and deleted.
+        Directory.CreateDirectory(PrefsDir)
+        File.WriteAllText(Path.Combine(PrefsDir, "Licence.lic"), "any key")
+        ErrorListMgnt.theErrorList.Clear()
+        Dim form As StockPosition.MainForm = StartMainForm()
+        Try
+            Assert.False(ErrorListMgnt.theErrorList.stateErrorList())
+            For Each theFile As String In {"Preferences.xml", "Log/Log.xml", "Language/Language.xml"}
+                Assert.True(File.Exists(Path.Combine(PrefsDir, theFile)), theFile)
+            Next
+            Assert.True(Directory.Exists(Path.Combine(PrefsDir, "Backup")))
+            Assert.False(File.Exists(Path.Combine(PrefsDir, "Licence.lic")))
+            Assert.True(LicenceKeyManagement.AdvertizingView)
+            ' The labels are loaded and written: the item's text is its French label in the file.
+            Dim addText As String = CType(GetPrivate(form, "ToolBarTreeAdd"), ToolStripItem).Text
+            Assert.Equal(addText, LanguageMgnt.currentLanguage.GetText("MainForm", "Label", "ToolBarTreeAdd", "France"))
+            Assert.Contains("<Label id=""ToolBarTreeAdd"">" & addText & "</Label>", File.ReadAllText(Path.Combine(PrefsDir, "Language", "Language.xml")))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StatusOptionsAndWindowSizeAreReadBackAtTheNextStart()
+        FreshStart()
+        Dim form As StockPosition.MainForm = StartMainForm()
+        Dim separator As Boolean = Item(form, "ButtonStatusSeparator").Checked
+        Dim clipboard As Boolean = Item(form, "ButtonStatusClearClipboard").Checked
+        Try
+            Item(form, "ButtonStatusSeparator").PerformClick()
+            Item(form, "ButtonStatusClearClipboard").PerformClick()
+            ' A user's resize: the new size, then the end of the move.
+            form.Size = New Size(900, 600)
+            CallPrivate(form, "OnResizeEnd", EventArgs.Empty)
+        Finally
+            form.Dispose()
+        End Try
+        form = StartMainForm()
+        Try
+            Assert.Equal(Not separator, Item(form, "ButtonStatusSeparator").Checked)
+            Assert.Equal(Not clipboard, Item(form, "ButtonStatusClearClipboard").Checked)
+            Assert.Equal(New Size(900, 600), form.Size)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LogAndErrorListOpenFromTheStatusBar()
+        FreshStart()
+        Dim form As StockPosition.MainForm = StartMainForm()
+        Try
+            Dim logRows As List(Of String) = Nothing
+            Answer(Sub(theDialog)
+                       logRows = Rows(theDialog)
+                       Press("Close")(theDialog)
+                   End Sub)
+            Item(form, "ButtonStatusTraceDisplay").PerformClick()
+            Assert.Contains(logRows, Function(r) r.Contains("Default main directory: "))
+
+            ErrorListMgnt.AddError("Test- shown in the list|detail")
+            Dim errorButton As ToolStripItem = GetPrivate(form, "ButtonStatusError")
+            Dim errorRows As List(Of String) = Nothing
+            Answer(Sub(theDialog)
+                       errorRows = Rows(theDialog)
+                       Press("Clear")(theDialog)
+                       Press("Close")(theDialog)
+                   End Sub)
+            errorButton.PerformClick()
+            Assert.Contains(errorRows, Function(r) r.Contains("Test- shown in the list|detail"))
+            Assert.False(ErrorListMgnt.theErrorList.stateErrorList())
+            Assert.False(errorButton.Enabled)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+End Class
