@@ -47,7 +47,7 @@ Namespace Global.LibraryGlobal
             Return okButton
         End Function
 
-        Private Function NewDialog(theTitle As String, theBody As Control, theWidth As Integer, theHeight As Integer, Optional thePrompt As String = Nothing) As Form
+        Friend Function NewDialog(theTitle As String, theBody As Control, theWidth As Integer, theHeight As Integer, Optional thePrompt As String = Nothing) As Form
             Dim theForm As New Form With {.Text = TitleOf(theTitle), .ClientSize = New Size(theWidth, theHeight)}
             AddOkCancel(theForm, theBody, thePrompt)
             Return theForm

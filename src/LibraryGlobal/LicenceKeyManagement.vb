@@ -40,20 +40,7 @@ Namespace Global.LibraryGlobal
             ''' <summary>Asks for a key; no key is accepted, so the result is always False.</summary>
             Public Function GetDialog() As Boolean
                 Try
-                    Using theForm As New Form()
-                        theForm.Text = Application.ProductName & " - Licence key"
-                        theForm.Size = New Size(420, 130)
-                        theForm.FormBorderStyle = FormBorderStyle.FixedDialog
-                        theForm.StartPosition = FormStartPosition.CenterParent
-                        Dim theText As New TextBox() With {.Dock = DockStyle.Top}
-                        Dim thePanel As New FlowLayoutPanel() With {.Dock = DockStyle.Bottom, .Height = 34, .FlowDirection = FlowDirection.RightToLeft}
-                        Dim buttonCancel As New Button() With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
-                        Dim buttonOk As New Button() With {.Text = "OK", .DialogResult = DialogResult.OK}
-                        thePanel.Controls.AddRange({buttonCancel, buttonOk})
-                        theForm.Controls.Add(theText)
-                        theForm.Controls.Add(thePanel)
-                        theForm.AcceptButton = buttonOk
-                        theForm.CancelButton = buttonCancel
+                    Using theForm As Form = DialogMgnt.NewDialog(Application.ProductName & " - Licence key", New TextBox(), 400, 60)
                         If theForm.ShowDialog() = DialogResult.OK Then
                             MessageBox.Show("This licence key is not valid.", theForm.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
