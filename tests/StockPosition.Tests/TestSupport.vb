@@ -11,10 +11,14 @@ Public Module TestSupport
     Public ReadOnly PrefsDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "StockPosition")
     Private answering As Timer = Nothing
 
-    ''' <summary>Deletes the program's preferences folder and returns a new empty scratch folder.</summary>
+    ''' <summary>
+    ''' Deletes the program's preferences folder and returns a new empty scratch folder. The home's
+    ''' Desktop folder is made, since Mono's file dialogs fall back to it.
+    ''' </summary>
     Public Function FreshStart() As String
         If answering IsNot Nothing Then answering.Stop()
         If Directory.Exists(PrefsDir) Then Directory.Delete(PrefsDir, True)
+        Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(PrefsDir), "Desktop"))
         Dim theDir As String = Path.Combine(Path.GetTempPath(), "sp-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(theDir)
         Return theDir
@@ -51,7 +55,12 @@ Public Module TestSupport
                                        If pending.Count = 0 Then answering.Stop() : Return
                                        For Each theDialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                            If theDialog.Modal AndAlso theDialog.Visible AndAlso seen.Add(theDialog) Then
-                                               pending.Dequeue()(theDialog)
+                                               ' A dialog the test did not expect is closed, so that the test fails instead of hanging.
+                                               Try
+                                                   pending.Dequeue()(theDialog)
+                                               Catch
+                                                   theDialog.Close()
+                                               End Try
                                                Exit For
                                            End If
                                        Next
@@ -63,15 +72,9 @@ Public Module TestSupport
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
-    ''' <summary>
-    ''' Clicks the dialog's button whose text, without its &amp;, is the one given; a dialog without
-    ''' it is closed, so that a test meeting another dialog than it expects fails instead of hanging.
-    ''' </summary>
+    ''' <summary>Clicks the dialog's button whose text, without its &amp;, is the one given.</summary>
     Public Function Press(buttonText As String) As Action(Of Form)
-        Return Sub(theDialog)
-                   Dim theButton As Button = AllControls(theDialog).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = buttonText)
-                   If theButton Is Nothing Then theDialog.Close() Else theButton.PerformClick()
-               End Sub
+        Return Sub(theDialog) AllControls(theDialog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
     End Function
 
     ''' <summary>Types a path into an open or save file dialog and accepts it.</summary>
