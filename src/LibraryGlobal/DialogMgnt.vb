@@ -284,8 +284,8 @@ Namespace Global.LibraryGlobal
         ''' <summary>Two masked fields (a value and its confirmation, labelled theLabel2); OK only when both are equal.</summary>
         Public Function DialogTextTextResult(ByRef theValue1 As String, ByRef theValue2 As String, Optional o3 As Object = Nothing, Optional o4 As Object = Nothing, Optional o5 As Object = Nothing, Optional o6 As Object = Nothing, Optional o7 As Object = Nothing, Optional thePrompt As String = Nothing, Optional theLabel2 As String = Nothing) As Boolean
             Try
-                Dim theBox1 As New TextBox With {.UseSystemPasswordChar = True, .Text = theValue1, .Dock = DockStyle.Top}
-                Dim theBox2 As New TextBox With {.UseSystemPasswordChar = True, .Text = theValue2, .Dock = DockStyle.Top}
+                Dim theBox1 As New TextBox With {.UseSystemPasswordChar = True, .Text = theValue1, .Dock = DockStyle.Top, .TabIndex = 0}
+                Dim theBox2 As New TextBox With {.UseSystemPasswordChar = True, .Text = theValue2, .Dock = DockStyle.Top, .TabIndex = 1}
                 Dim theBody As New Panel With {.Padding = New Padding(6, 0, 6, 0)}
                 theBody.Controls.Add(theBox2)
                 theBody.Controls.Add(New Label With {.Text = theLabel2, .Dock = DockStyle.Top, .Height = 24, .TextAlign = ContentAlignment.BottomLeft})
