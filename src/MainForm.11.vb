@@ -6,6 +6,7 @@ Imports LibrarySQLite
 
 Partial Public Class MainForm
     Inherits Form
+    Implements IMessageFilter
 
 #Region "Database Components tab"
 
@@ -371,6 +372,53 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub MainForm_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        Application.RemoveMessageFilter(Me)
+    End Sub
+
+    Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+
+        ' The close box ends the program as Exit does. EndProgram disposes the window itself, so
+        ' this close is cancelled, and stays so when the user refuses to end.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            EndProgram()
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Keyboard and mouse input (WM_KEYDOWN to WM_SYSDEADCHAR, WM_MOUSEMOVE to WM_MOUSEHWHEEL)
+    ''' starts the count of unused seconds again. No message is held back.
+    ''' </summary>
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        If (m.Msg >= &H100 And m.Msg <= &H109) Or (m.Msg >= &H200 And m.Msg <= &H20E) Then UnusedSeconds = 0
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Counts the seconds with no input while a database is open and its auto-close option is
+    ''' ticked, but not while StopTimer is raised by a long operation or a dialog, nor while any
+    ''' modal dialog is open (such as the alerts shown on opening). At the option's minutes the
+    ''' database is closed as File > Close does, with a sound when that option is ticked.
+    ''' </summary>
+    Private Sub TimerAutoClose_Tick(sender As Object, e As EventArgs) Handles TimerAutoClose.Tick
+
+        Try
+
+            If StopTimer Or Len(DefaultDatabase) <= 0 Or Not CheckBoxDatabaseAutoClose.Checked Then Exit Sub
+            If Application.OpenForms.OfType(Of Form)().Any(Function(theForm) theForm.Modal) Then Exit Sub
+
+            UnusedSeconds += 1
+            If UnusedSeconds < OptionDurationAutoClose.Value * 60 Then Exit Sub
+
+            LogIt("Closing the database after " & OptionDurationAutoClose.Value & " unused minutes: " & DefaultDatabase)
+            CloseDataBase()
+            If CheckBoxDatabaseAutoCloseSound.Checked Then My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Asterisk)
+
+        Catch ex As Exception
+            ErrorListMgnt.AddError("StockPosition- closing the unused database operation failed.|" & ex.Message, True, False, True)
+        End Try
+
     End Sub
 
     Private Sub MainForm_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
@@ -407,6 +455,9 @@ Partial Public Class MainForm
 
             ' Assign Error List style
             ErrorListMgnt.errorButtonDisplay = ButtonStatusError
+
+            ' Input is watched for the automatic close of an unused database
+            Application.AddMessageFilter(Me)
 
             ' Reload windows settings
             PreferencesMgnt.LoadFormSizePrefs(Me)

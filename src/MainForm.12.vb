@@ -428,7 +428,7 @@ Partial Public Class MainForm
                         ' A component without values is not kept: the node is dropped and the add
                         ' is reported as failed.
                         If myTreeNodeNew.Tag Is Nothing Then
-                            TreeViewData.Nodes.Remove(myTreeNodeNew)
+                            myTreeNodeNew.Remove()
                             myTreeNodeNew = Nothing
                             ErrorListMgnt.AddError("Unable to add new item: " & svNodeTitle, True)
                             Exit Sub

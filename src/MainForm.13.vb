@@ -145,7 +145,7 @@ Partial Public Class MainForm
             End Select
             ' The node is removed only after the database delete for its folder has succeeded. For
             ' any other parent no record is touched, and only the tree changes.
-            TreeViewData.Nodes.Remove(TreeViewData.SelectedNode)
+            TreeViewData.SelectedNode.Remove()
             Exit Sub
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- deleting item operation failed." & "|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)

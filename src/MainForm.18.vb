@@ -218,7 +218,7 @@ Partial Public Class MainForm
             If DataGridComponentOut.RowCount <= 0 Then Exit Sub
 
             GridViewMgnt.ExportGridToJSON(DataGridComponentOut,
-                                          TableComponents,
+                                          TableComponentsOut,
                                           ToolBarComponentOutLabel.Text & "Export")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- exporting Output Component table to JSON operation failed." & "|" & ex.Message)

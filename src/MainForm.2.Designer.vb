@@ -191,6 +191,7 @@ Partial Class MainForm
         '
         'ToolBarTreeSearchBarcode
         '
+        Me.ToolBarTreeSearchBarcode.TextBox.MinimumSize = New System.Drawing.Size(100, 0)
         Me.ToolBarTreeSearchBarcode.HideSelection = False
         Me.ToolBarTreeSearchBarcode.Name = "ToolBarTreeSearchBarcode"
         Me.ToolBarTreeSearchBarcode.Size = New System.Drawing.Size(100, 25)

@@ -29,6 +29,7 @@ Partial Public Class MainForm
     Private Property TheFormName As String = Nothing
     Private Property OptionsIsLoading As Boolean = False
     Private Property StopTimer As Boolean = False
+    Private Property UnusedSeconds As Integer = 0
 
     'This is for the list categories
     Private Property DefaultListCategory1 As List(Of String) = New List(Of String)
@@ -320,6 +321,7 @@ Partial Public Class MainForm
             ToolBarComponentChartChoice3D.Checked = GetPreferences(ToolBarComponentChartChoice3D.Name.ToString, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
             ToolBarComponentChartChoiceLine.Checked = GetPreferences(ToolBarComponentChartChoiceLine.Name.ToString, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
             ToolBarComponentChartChoiceDateChanged.Checked = GetPreferences(ToolBarComponentChartChoiceDateChanged.Name.ToString, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
+            ToolBarComponentChartChoiceDateMonth.Checked = GetPreferences(ToolBarComponentChartChoiceDateMonth.Name.ToString, ToolBarComponentChartChoiceDateMonth.Checked, ChartPrefs)
             ' DateInOut is always the opposite of DateChanged, so only DateChanged is stored.
             ToolBarComponentChartChoiceDateInOut.Checked = Not ToolBarComponentChartChoiceDateChanged.Checked
 

@@ -70,21 +70,6 @@ Partial Public Class MainForm
             ' Init Last Activity Changes and Read File Property & Option tables values
             vReturn = ReadPropertyValues(True)
 
-            ' back up the opened file
-            If Len(DatabaseBackupFolderText.Text) > 0 Then
-
-                ' Check crash recovery backup feature
-                If CheckBoxDatabaseAutoBackup.Checked Then FileSystemLib.RotaBackupFile(theDBfile, OptionNumberAutoBackup.Value, DatabaseBackupFolderText.Text)
-
-                ' Check end of the month auto back up
-                If CheckBoxDatabaseAutoBackupMonth.Checked Then FileSystemLib.BackupFile(theDBfile, "bak", True, False, DatabaseBackupFolderText.Text, "_" & Format(Now.Month, "0#"))
-
-            Else
-                If CheckBoxDatabaseAutoBackup.Checked Or CheckBoxDatabaseAutoBackupMonth.Checked Then
-                    ErrorListMgnt.AddError(InfoLabel & "- unable to backup database file." & "|Destination folder is not set.")
-                End If
-            End If
-
         Catch ex As Exception
             ErrorListMgnt.AddError(InfoLabel & "- building default data tree operation failed." & "|" & ex.Message)
             ' EndUpdate is repeated here so the tree is not left suspended when an exception skips
@@ -150,6 +135,8 @@ Partial Public Class MainForm
             TextRefInternalComponent.Text = Nothing
             TextRefExternalComponent.Text = Nothing
             TextWarehouseComponent.Text = Nothing
+            ToolBarComponentAlertQuantity.Text = "0"
+            TextMarginComponent.Text = Nothing
             CheckDateAlertComponent.Checked = False
             ' The items are cleared before refilling so repeated calls do not pile up duplicate
             ' entries.

@@ -651,6 +651,11 @@ Partial Class MainForm
         Me.TimerNewVersion.Interval = 150
         Me.TimerNewVersion.Tag = "1"
         '
+        'TimerAutoClose
+        '
+        Me.TimerAutoClose.Enabled = True
+        Me.TimerAutoClose.Interval = 1000
+        '
         'ImageListIcon
         '
         Me.ImageListIcon.ImageStream = CType(resources.GetObject("ImageListIcon.ImageStream"), System.Windows.Forms.ImageListStreamer)

@@ -84,6 +84,21 @@ Partial Public Class MainForm
                 'Displays options and settings
                 OpenDataBase = ReadDBoptionValues()
 
+                ' back up the opened file, with the options just read from it
+                If Len(DatabaseBackupFolderText.Text) > 0 Then
+
+                    ' Check crash recovery backup feature
+                    If CheckBoxDatabaseAutoBackup.Checked Then FileSystemLib.RotaBackupFile(theDBfile, OptionNumberAutoBackup.Value, DatabaseBackupFolderText.Text)
+
+                    ' Check end of the month auto back up
+                    If CheckBoxDatabaseAutoBackupMonth.Checked Then FileSystemLib.BackupFile(theDBfile, "bak", True, False, DatabaseBackupFolderText.Text, "_" & Format(Now.Month, "0#"))
+
+                Else
+                    If CheckBoxDatabaseAutoBackup.Checked Or CheckBoxDatabaseAutoBackupMonth.Checked Then
+                        ErrorListMgnt.AddError(InfoLabel & "- unable to backup database file." & "|Destination folder is not set.")
+                    End If
+                End If
+
                 'Check the alert screen
                 If Me.CheckBoxDatabaseAlertDate.Checked Or Me.CheckBoxDatabaseAlertLowQuantity.Checked Then
 

@@ -40,6 +40,7 @@ Partial Class MainForm
     Friend WithEvents LabelStatusDir As ToolStripStatusLabel
     Friend WithEvents ToolTipLanguage As ToolTip
     Friend WithEvents TimerNewVersion As Timer
+    Friend WithEvents TimerAutoClose As Timer
     Friend WithEvents ImageListTree As ImageList
     Friend WithEvents ButtonInfoDonation As Button
     Friend WithEvents ButtonInfoInfo As Button

@@ -220,7 +220,7 @@ Partial Public Class MainForm
                 ApplicationTitle.Text = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
             End If
 
-            ApplicationVersion.Text = String.Format("Version {0}.{1: 00}.{2}.{3}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build, My.Application.Info.Version.Revision)
+            ApplicationVersion.Text = String.Format("Version {0}.{1:00}.{2}.{3}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build, My.Application.Info.Version.Revision)
             ApplicationCopyright.Text = My.Application.Info.Copyright
 
             ' web update not busy mode

@@ -450,6 +450,7 @@ Partial Class MainForm
         Me.LabelStatusDir = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolTipLanguage = New System.Windows.Forms.ToolTip(Me.components)
         Me.TimerNewVersion = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerAutoClose = New System.Windows.Forms.Timer(Me.components)
         Me.ImageListIcon = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolBarComponentOutSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolBarComponentInSeparator4 = New System.Windows.Forms.ToolStripSeparator()

@@ -24,10 +24,13 @@ Namespace Global.LibraryGlobal
             Return MsgBoxResult.No
         End Function
 
-        ''' <summary>Checks theURL for a newer version and tells the user. True when there is one.</summary>
-        Public Function CheckNewVersionDialog(theURL As String, theTitle As String, theMessage As String, Optional o As Object = Nothing, Optional logActivity As Boolean = False) As Boolean
+        ''' <summary>
+        ''' Checks theURL for a newer version and tells the user: theNewerMessage when there is one,
+        ''' theMessage otherwise. True when there is one.
+        ''' </summary>
+        Public Function CheckNewVersionDialog(theURL As String, theNewerMessage As String, theMessage As String, Optional o As Object = Nothing, Optional logActivity As Boolean = False) As Boolean
             Dim isNewer As Boolean = CheckNewVersionProgram(theURL, o, logActivity) = MsgBoxResult.Yes
-            MessageBox.Show(theMessage & vbCrLf & vbCrLf & If(isNewer, "A new version is available.", "No new version is available."), theTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            DialogMgnt.DialogMessage(If(isNewer, theNewerMessage, theMessage))
             Return isNewer
         End Function
 

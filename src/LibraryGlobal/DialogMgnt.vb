@@ -151,16 +151,20 @@ Namespace Global.LibraryGlobal
             End Try
         End Function
 
-        ''' <summary>Date picker; True on OK with theDate set (its time of day kept). theMinDate: earliest date allowed.</summary>
+        ''' <summary>
+        ''' Date picker; True on OK with theDate set (its time of day kept). theMinDate: earliest date
+        ''' allowed; an earlier date chosen is raised to it on OK. It is not the picker's MinDate, since
+        ''' Mono's picker throws when Down is pressed at its MinDate.
+        ''' </summary>
         Public Function DialogDateSelection(ByRef theDate As Date, Optional theMode As Integer = 1, Optional theTitle As String = Nothing, Optional logActivity As Boolean = False, Optional theMinDate As String = Nothing) As Boolean
             Try
                 Dim thePicker As New DateTimePicker With {.Format = DateTimePickerFormat.Long}
-                If IsDate(theMinDate) Then thePicker.MinDate = CDate(theMinDate).Date
-                thePicker.Value = If(theDate < thePicker.MinDate, thePicker.MinDate, If(theDate > thePicker.MaxDate, thePicker.MaxDate, theDate))
+                Dim theMin As Date = If(IsDate(theMinDate), CDate(theMinDate).Date, thePicker.MinDate)
+                thePicker.Value = If(theDate < theMin, theMin, If(theDate > thePicker.MaxDate, thePicker.MaxDate, theDate))
                 Using theForm As Form = NewDialog(theTitle, thePicker, 300, 70)
                     If theForm.ShowDialog() <> DialogResult.OK Then Return False
                 End Using
-                theDate = thePicker.Value.Date.Add(theDate.TimeOfDay)
+                theDate = If(thePicker.Value.Date < theMin, theMin, thePicker.Value.Date).Add(theDate.TimeOfDay)
                 Return True
             Catch ex As Exception
                 ErrorListMgnt.AddError("LibraryGlobal- selecting date operation failed.|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)

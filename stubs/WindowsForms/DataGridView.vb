@@ -1,6 +1,9 @@
 ' Stand-in for the part of Windows Forms' DataGridView that Mono leaves out: Mono's grid never
-' raises RowValidating and RowValidated, on which StockPosition saves its input and output rows.
-' This grid raises both when the current cell moves to another row, as .NET does.
+' raises RowValidating and RowValidated, on which StockPosition saves its input and output rows,
+' nor UserDeletingRow and UserDeletedRow, on which it deletes them. This grid raises RowValidating
+' before the current cell moves to another row, and stays on the row when it is cancelled, then
+' RowValidated after the move; and on Del with whole rows selected, UserDeletingRow for each row,
+' removing it and raising UserDeletedRow unless cancelled, as .NET does.
 Namespace Global.MonoStandIn
 
     Public Class DataGridView
@@ -12,18 +15,40 @@ Namespace Global.MonoStandIn
             Dim leftRow As Integer = CurrentCellAddress.Y
             Dim moved As Boolean
             ' Mono moves the current cell again from inside a move; only the outer move counts.
+            Dim leaving As Boolean = moving = 0 AndAlso rowIndex >= 0 AndAlso leftRow >= 0 AndAlso leftRow < Rows.Count AndAlso rowIndex <> leftRow
+            If leaving Then
+                ' The cell being edited is committed first, so that the row is checked with its value.
+                If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return False
+                Dim validating As New DataGridViewCellCancelEventArgs(CurrentCellAddress.X, leftRow)
+                OnRowValidating(validating)
+                If validating.Cancel Then Return False
+            End If
             moving += 1
             Try
                 moved = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
             Finally
                 moving -= 1
             End Try
-            If moving = 0 AndAlso moved AndAlso rowIndex >= 0 AndAlso leftRow >= 0 AndAlso leftRow < Rows.Count AndAlso CurrentCellAddress.Y <> leftRow Then
-                Dim validating As New DataGridViewCellCancelEventArgs(columnIndex, leftRow)
-                OnRowValidating(validating)
-                If Not validating.Cancel Then OnRowValidated(New DataGridViewCellEventArgs(columnIndex, leftRow))
-            End If
+            If leaving AndAlso moved AndAlso CurrentCellAddress.Y <> leftRow Then OnRowValidated(New DataGridViewCellEventArgs(columnIndex, leftRow))
             Return moved
+        End Function
+
+        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            If e.KeyCode <> Keys.Delete OrElse Not AllowUserToDeleteRows OrElse IsCurrentCellInEditMode OrElse SelectedRows.Count = 0 Then Return MyBase.ProcessDataGridViewKey(e)
+            For Each theRow As DataGridViewRow In SelectedRows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+                Dim deleting As New DataGridViewRowCancelEventArgs(theRow)
+                OnUserDeletingRow(deleting)
+                If deleting.Cancel Then Continue For
+                ' The current cell leaves the removed row without checking it.
+                moving += 1
+                Try
+                    Rows.Remove(theRow)
+                Finally
+                    moving -= 1
+                End Try
+                OnUserDeletedRow(New DataGridViewRowEventArgs(theRow))
+            Next
+            Return True
         End Function
 
     End Class

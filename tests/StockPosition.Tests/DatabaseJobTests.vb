@@ -148,6 +148,61 @@ Public Class DatabaseJobTests
     End Sub
 
     <Fact>
+    Public Sub ReopenedDatabaseIsBackedUpWithItsOwnOptions()
+        Dim dir As String = FreshStart()
+        Dim copies As String = Directory.CreateDirectory(Path.Combine(dir, "copies")).FullName
+        NewDatabase(Path.Combine(dir, "kept.db"))
+        Try
+            ' Options: backups in another folder, five rotating copies.
+            Tree().SelectedNode = Tree().Nodes(0).Nodes(1)
+            CType(GetPrivate(form, "DatabaseBackupFolderText"), TextBox).Text = copies
+            CType(GetPrivate(form, "OptionNumberAutoBackup"), TrackBar).Value = 5
+            CType(GetPrivate(form, "ButtonOkOption"), Button).PerformClick()
+            For i As Integer = 1 To 6
+                Item("FileMenuItemClose").PerformClick()
+                Item("FileMenuRecentFile1").PerformClick()
+            Next
+
+            Dim expected As String() = {"kept.db.1", "kept.db.2", "kept.db.3", "kept.db.4", "kept.db.5", "kept_" & Now.Month.ToString("00") & ".bak"}
+            Assert.Equal(expected, Directory.GetFiles(copies).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnusedDatabaseClosesByItselfAfterTheChosenMinutes()
+        Dim db As String = Path.Combine(FreshStart(), "idle.db")
+        NewDatabase(db)
+        Try
+            CType(GetPrivate(form, "OptionDurationAutoClose"), TrackBar).Value = 1
+            Dim seconds As Action(Of Integer) = Sub(count)
+                                                    For i As Integer = 1 To count
+                                                        CallPrivate(form, "TimerAutoClose_Tick", form, EventArgs.Empty)
+                                                    Next
+                                                End Sub
+            ' A mouse move starts the minute again, and a dialog of the program holds the count.
+            seconds(59)
+            Dim mouseMove As Message = Message.Create(form.Handle, &H200, IntPtr.Zero, IntPtr.Zero)
+            form.PreFilterMessage(mouseMove)
+            seconds(59)
+            Tree().SelectedNode = ComponentFolder()
+            Answer(Sub(theDialog)
+                       seconds(120)
+                       theDialog.Close()
+                   End Sub)
+            Item("ToolBarTreeAdd").PerformClick()
+            Assert.Equal(db, GetPrivate(form, "DefaultDatabase"))
+
+            seconds(1)
+            Assert.Null(GetPrivate(form, "DefaultDatabase"))
+            Assert.Equal(0, Tree().Nodes.Count)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TreeShowsOnePageAtATimeWithoutHeaders()
         NewDatabase(Path.Combine(FreshStart(), "pages.db"))
         Try
@@ -161,6 +216,7 @@ Public Class DatabaseJobTests
                 Tree().SelectedNode = page.Key
                 Application.DoEvents()
                 Assert.Same(GetPrivate(form, page.Value), tabs.SelectedTab)
+                If page.Value = "TabDatabaseAbout" Then Assert.Matches("^Version \d+\.\d\d\.\d+\.\d+$", CType(GetPrivate(form, "ApplicationVersion"), Label).Text)
                 Assert.Equal(New Rectangle(Point.Empty, tabs.Size), tabs.DisplayRectangle)
                 Assert.Equal(tabs.DisplayRectangle, tabs.SelectedTab.Bounds)
             Next

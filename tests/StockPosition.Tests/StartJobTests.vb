@@ -47,9 +47,11 @@ Public Class StartJobTests
         Dim form As StockPosition.MainForm = StartMainForm()
         Dim separator As Boolean = Item(form, "ButtonStatusSeparator").Checked
         Dim clipboard As Boolean = Item(form, "ButtonStatusClearClipboard").Checked
+        Dim byMonth As Boolean = Item(form, "ToolBarComponentChartChoiceDateMonth").Checked
         Try
             Item(form, "ButtonStatusSeparator").PerformClick()
             Item(form, "ButtonStatusClearClipboard").PerformClick()
+            Item(form, "ToolBarComponentChartChoiceDateMonth").PerformClick()
             ' A user's resize: the new size, then the end of the move.
             form.Size = New Size(900, 600)
             CallPrivate(form, "OnResizeEnd", EventArgs.Empty)
@@ -60,7 +62,48 @@ Public Class StartJobTests
         Try
             Assert.Equal(Not separator, Item(form, "ButtonStatusSeparator").Checked)
             Assert.Equal(Not clipboard, Item(form, "ButtonStatusClearClipboard").Checked)
+            Assert.Equal(Not byMonth, Item(form, "ToolBarComponentChartChoiceDateMonth").Checked)
             Assert.Equal(New Size(900, 600), form.Size)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CloseBoxSavesTheWindowAndClearsTheClipboardAsExitDoes()
+        FreshStart()
+        Dim form As StockPosition.MainForm = StartMainForm()
+        Try
+            If Not Item(form, "ButtonStatusClearClipboard").Checked Then Item(form, "ButtonStatusClearClipboard").PerformClick()
+            Clipboard.SetText("copied")
+            form.Size = New Size(880, 610)
+            ' The close request that a window manager sends for the close box.
+            form.Close()
+
+            Assert.True(form.IsDisposed)
+            Assert.False(Clipboard.ContainsText())
+            Assert.Equal(880, CInt(PreferencesMgnt.GetPreferences("MainFormWidth", 0, "Forms")))
+            Assert.NotEqual(-1, CInt(PreferencesMgnt.GetPreferences("SplitMainForm", -1, "Splitter")))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReleaseCheckSaysInTheProgramsLanguageThatNothingNewerAnswers()
+        FreshStart()
+        Dim form As StockPosition.MainForm = StartMainForm()
+        Try
+            Dim shown As List(Of String) = Nothing
+            Answer(Sub(theDialog)
+                       ' Mono's message box keeps its text in a private field.
+                       shown = theDialog.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(f) TryCast(f.GetValue(theDialog), String)).ToList()
+                       Press("OK")(theDialog)
+                   End Sub)
+            Item(form, "HelpMenuItemInternetVersion").PerformClick()
+
+            ' Message 41 and the version, and nothing else.
+            Assert.Contains(shown, Function(field) Text.RegularExpressions.Regex.IsMatch(If(field, ""), "^" & LanguageMgnt.GetFormMessage("MainForm", 41) & vbCrLf & "Version \d+\.\d\d\.\d+\.\d+$"))
         Finally
             form.Dispose()
         End Try

@@ -95,6 +95,131 @@ Public Class StockJobTests
     End Sub
 
     <Fact>
+    Public Sub RefusedRowsKeepTheCurrentCellAndDelDeletesASelectedRow()
+        Dim id As String = AddComponent("Bolt")
+        Try
+            Dim inputs As DataGridView = Grid("DataGridComponentIn"), outputs As DataGridView = Grid("DataGridComponentOut")
+            ' An input of 0 (message 14) and an output larger than the stock (message 15) hold the user on the row.
+            TypeCell(inputs, 0, 1, "0") : LeaveRow(inputs)
+            TypeCell(outputs, 0, 1, "3") : LeaveRow(outputs)
+            Assert.Equal({0, 0}, {inputs.CurrentCell.RowIndex, outputs.CurrentCell.RowIndex})
+            TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
+            TypeCell(outputs, 0, 1, "2") : LeaveRow(outputs)
+
+            ' Del on a selected row asks message 18: No keeps the row, Yes deletes it from the grid and the database.
+            For Each side As String In {"Out", "In"}
+                Dim theGrid As DataGridView = Grid("DataGridComponent" & side)
+                For Each choice As String In {"No", "Yes"}
+                    theGrid.ClearSelection()
+                    theGrid.Rows(0).Selected = True
+                    Answer(Press(choice))
+                    CallPrivate(theGrid, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+                    Dim kept As Integer = If(choice = "No", 1, 0)
+                    Assert.Equal(kept, theGrid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+                    Assert.Equal(kept, Stored("Components" & side, "quantity", id).Count)
+                Next
+            Next
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OutputJsonExportIsKeyedByTheOutputsTable()
+        AddComponent("Bolt")
+        Dim json As String = Path.Combine(Path.GetDirectoryName(db), "out.json")
+        Try
+            TypeCell(Grid("DataGridComponentIn"), 0, 1, "5") : LeaveRow(Grid("DataGridComponentIn"))
+            TypeCell(Grid("DataGridComponentOut"), 0, 1, "2") : LeaveRow(Grid("DataGridComponentOut"))
+            Answer(ChooseFile(json))
+            CType(GetPrivate(form, "ToolBarComponentOutExportJSON"), ToolStripItem).PerformClick()
+
+            Assert.StartsWith("{""ComponentsOut"": [", File.ReadAllText(json))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewComponentTakesNoAlertQuantityNorMarginOfTheOneShownBefore()
+        Dim first As String = AddComponent("Bolt")
+        Try
+            Answer(Sub(theDialog)
+                       AllControls(theDialog).OfType(Of NumericUpDown)().Single().Value = 20
+                       Press("OK")(theDialog)
+                   End Sub)
+            CType(GetPrivate(form, "ToolBarComponentAlertQuantity"), ToolStripItem).PerformClick()
+            CType(GetPrivate(form, "TextMarginComponent"), TextBox).Text = "15"
+            CType(GetPrivate(form, "ToolBarComponentDetailsSave"), ToolStripItem).PerformClick()
+            Assert.Equal({"20|15"}, Stored("Components", "alertquantity,margin", first))
+
+            Assert.Equal({"0|"}, Stored("Components", "alertquantity,margin", AddComponent("Nut")))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeletedComponentLeavesTheTreeAtOnce()
+        Dim id As String = AddComponent("Bolt")
+        Try
+            Answer(Press("Yes"))
+            CType(GetPrivate(form, "ToolBarTreeDelete"), ToolStripItem).PerformClick()
+
+            Assert.Empty(Stored("Components", "namelabel", id))
+            Dim tree As TreeView = GetPrivate(form, "TreeViewData")
+            Assert.Empty(LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0)).Nodes)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BarcodeTypedInTheTreeToolbarSelectsItsComponent()
+        AddComponent("Bolt")
+        Try
+            CType(GetPrivate(form, "TextBarCodeComponent"), TextBox).Text = "4006381333931"
+            CType(GetPrivate(form, "ToolBarComponentDetailsSave"), ToolStripItem).PerformClick()
+            Dim tree As TreeView = GetPrivate(form, "TreeViewData")
+            tree.SelectedNode = tree.Nodes(0)
+            Application.DoEvents()
+            ' The box keeps its 100 pixels on the toolbar, where it can be clicked and typed in.
+            Dim box As ToolStripTextBox = GetPrivate(form, "ToolBarTreeSearchBarcode")
+            Assert.True(box.TextBox.Width >= 100 AndAlso box.Placement = ToolStripItemPlacement.Main, box.TextBox.Bounds.ToString())
+
+            box.Text = "4006381333931"
+            Assert.Equal("Bolt", tree.SelectedNode.Text)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AlertDateDialogRaisesADayBeforeItsEarliestOne()
+        Dim id As String = AddComponent("Bolt")
+        Try
+            CType(GetPrivate(form, "CheckDateAlertComponent"), CheckBox).Checked = True
+            CType(GetPrivate(form, "DateTimeAlertComponent"), DateTimePicker).Value = Today
+            CType(GetPrivate(form, "ToolBarComponentDetailsSave"), ToolStripItem).PerformClick()
+            Dim before As List(Of String) = Stored("Components", "alertdate", id)
+
+            ' The earliest day is today: the day before, as Down gives at today, is taken and raised on OK.
+            Dim taken As Boolean = False
+            Answer(Sub(theDialog)
+                       AllControls(theDialog).OfType(Of DateTimePicker)().Single().Value = Today.AddDays(-1)
+                       taken = True
+                       Press("OK")(theDialog)
+                   End Sub)
+            CType(GetPrivate(form, "ToolBarComponentAlertDate"), ToolStripItem).PerformClick()
+
+            Assert.True(taken)
+            Assert.Equal(before, Stored("Components", "alertdate", id))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AllInputsOfAComponentWithoutOutputsAreDeleted()
         Dim id As String = AddComponent("Washer")
         Try
