@@ -96,8 +96,7 @@ Public Class StartJobTests
         Try
             Dim shown As List(Of String) = Nothing
             Answer(Sub(theDialog)
-                       ' Mono's message box keeps its text in a private field.
-                       shown = theDialog.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(f) TryCast(f.GetValue(theDialog), String)).ToList()
+                       shown = MessageTexts(theDialog)
                        Press("OK")(theDialog)
                    End Sub)
             Item(form, "HelpMenuItemInternetVersion").PerformClick()

@@ -309,8 +309,7 @@ Public Class StockJobTests
             status.Text = "Import done"
             Dim shown As String = Nothing
             Answer(Sub(theDialog)
-                       ' Mono's message box draws its text itself and keeps it in a private field.
-                       shown = String.Join(" ", theDialog.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Select(Function(f) TryCast(f.GetValue(theDialog), String)))
+                       shown = String.Join(" ", MessageTexts(theDialog))
                        Press("OK")(theDialog)
                    End Sub)
             ' A user's double click: the pointer over the item, then two presses.

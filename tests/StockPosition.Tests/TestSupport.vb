@@ -72,6 +72,11 @@ Public Module TestSupport
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    ''' <summary>The texts a message box holds: Mono's draws its text itself and keeps it in a private field.</summary>
+    Public Function MessageTexts(theDialog As Form) As List(Of String)
+        Return theDialog.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Select(Function(f) TryCast(f.GetValue(theDialog), String)).ToList()
+    End Function
+
     ''' <summary>Clicks the dialog's button whose text, without its &amp;, is the one given.</summary>
     Public Function Press(buttonText As String) As Action(Of Form)
         Return Sub(theDialog) AllControls(theDialog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
