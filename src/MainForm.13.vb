@@ -144,8 +144,11 @@ Partial Public Class MainForm
                 Case Else
             End Select
             ' The node is removed only after the database delete for its folder has succeeded. For
-            ' any other parent no record is touched, and only the tree changes.
+            ' any other parent no record is touched, and only the tree changes. When no node is
+            ' selected after the removal, its parent is, so that the card shows a node still there.
+            Dim theParent As TreeNode = TreeViewData.SelectedNode.Parent
             TreeViewData.SelectedNode.Remove()
+            If TreeViewData.SelectedNode Is Nothing Then TreeViewData.SelectedNode = theParent
             Exit Sub
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- deleting item operation failed." & "|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)

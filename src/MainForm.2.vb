@@ -411,10 +411,11 @@ Partial Public Class MainForm
             ' while exactly five days does not.
             If Now.Subtract(theDate).Days > 5 Then    ' nb jours
                 LabelNewRelease.Text &= " - "
-                LabelNewRelease.Visible = CheckNewVersionProgram("https://" & GetMessage(100, Nothing) & "/StockPosition/release.html", Nothing, False) = MsgBoxResult.Yes
+                Dim isNewer As Boolean = CheckNewVersionProgram("https://" & GetMessage(100, Nothing) & "/StockPosition/release.html", Nothing, False) = MsgBoxResult.Yes
+                LabelNewRelease.Visible = isNewer
                 ' The check date is stored only when no newer release is reported, so a found
                 ' release is checked and shown again on every later start.
-                If Not LabelNewRelease.Visible Then SetPreferences("LastCheckRelease", Format(Now, "yyyy-MM-dd"), "Global")  ' Keep message after 5 days...
+                If Not isNewer Then SetPreferences("LastCheckRelease", Format(Now, "yyyy-MM-dd"), "Global")  ' Keep message after 5 days...
             End If
 
         Catch ex As Exception

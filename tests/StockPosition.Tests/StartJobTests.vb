@@ -1,3 +1,4 @@
+Imports System.Net
 Imports LibraryGlobal
 
 ''' <summary>
@@ -90,7 +91,7 @@ Public Class StartJobTests
     End Sub
 
     <Fact>
-    Public Sub ReleaseCheckSaysInTheProgramsLanguageThatNothingNewerAnswers()
+    Public Sub ReleaseCheckSaysNothingNewerInTheProgramsLanguageAndANewerOneIsCheckedAgain()
         FreshStart()
         Dim form As StockPosition.MainForm = StartMainForm()
         Try
@@ -103,10 +104,54 @@ Public Class StartJobTests
 
             ' Message 41 and the version, and nothing else.
             Assert.Contains(shown, Function(field) Text.RegularExpressions.Regex.IsMatch(If(field, ""), "^" & LanguageMgnt.GetFormMessage("MainForm", 41) & vbCrLf & "Version \d+\.\d\d\.\d+\.\d+$"))
+            PreferencesMgnt.SetPreferences("LastCheckRelease", "2020-01-01", "Global")
+        Finally
+            form.Dispose()
+        End Try
+
+        ' A newer release found by the start's check, six days or more after the last one, keeps
+        ' the date of that last check, so that the next starts check and show it again.
+        Dim port As Integer = LocalRelease.Serve("StockPosition 9.0.0.0")
+        WebRequest.RegisterPrefix("https://localhost/StockPosition/release.html", New LocalRelease With {.Port = port})
+        form = StartMainForm()
+        Try
+            Assert.Equal("2020-01-01", PreferencesMgnt.GetPreferences("LastCheckRelease", "", "Global"))
         Finally
             form.Dispose()
         End Try
     End Sub
+
+    ''' <summary>Sends a https request for the release page to a local http server.</summary>
+    Private Class LocalRelease
+        Implements IWebRequestCreate
+        Public Port As Integer
+
+        ''' <summary>Answers thePage to one request from a new local http server; returns its port.</summary>
+        Public Shared Function Serve(thePage As String) As Integer
+            Dim free As New Sockets.TcpListener(IPAddress.Loopback, 0)
+            free.Start()
+            Dim thePort As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
+            free.Stop()
+            Dim server As New HttpListener()
+            server.Prefixes.Add("http://localhost:" & thePort & "/")
+            server.Start()
+            Threading.Tasks.Task.Run(Sub()
+                                         Dim context As HttpListenerContext = server.GetContext()
+                                         Dim theBytes As Byte() = Text.Encoding.UTF8.GetBytes(thePage)
+                                         context.Response.ContentLength64 = theBytes.Length
+                                         context.Response.OutputStream.Write(theBytes, 0, theBytes.Length)
+                                         context.Response.Close()
+                                         server.Close()
+                                     End Sub)
+            Return thePort
+        End Function
+
+        Public Function Create(uri As Uri) As WebRequest Implements IWebRequestCreate.Create
+            Dim theRequest As HttpWebRequest = WebRequest.CreateHttp("http://localhost:" & Port & uri.PathAndQuery)
+            theRequest.Proxy = Nothing
+            Return theRequest
+        End Function
+    End Class
 
     <Fact>
     Public Sub LogAndErrorListOpenFromTheStatusBar()

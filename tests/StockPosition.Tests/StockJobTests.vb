@@ -103,6 +103,12 @@ Public Class StockJobTests
             TypeCell(inputs, 0, 1, "0") : LeaveRow(inputs)
             TypeCell(outputs, 0, 1, "3") : LeaveRow(outputs)
             Assert.Equal({0, 0}, {inputs.CurrentCell.RowIndex, outputs.CurrentCell.RowIndex})
+            ' A click on the header of another row changes neither the current cell nor the selection.
+            Dim header As Rectangle = inputs.GetRowDisplayRectangle(inputs.NewRowIndex, False)
+            Dim click As New MouseEventArgs(MouseButtons.Left, 1, inputs.RowHeadersWidth \ 2, header.Y + header.Height \ 2, 0)
+            CallPrivate(inputs, "OnMouseDown", click) : CallPrivate(inputs, "OnMouseUp", click)
+            Assert.Equal(0, inputs.CurrentCell.RowIndex)
+            Assert.False(inputs.Rows(inputs.NewRowIndex).Selected)
             TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
             TypeCell(outputs, 0, 1, "2") : LeaveRow(outputs)
 
@@ -168,7 +174,11 @@ Public Class StockJobTests
 
             Assert.Empty(Stored("Components", "namelabel", id))
             Dim tree As TreeView = GetPrivate(form, "TreeViewData")
-            Assert.Empty(LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0)).Nodes)
+            Dim folder As TreeNode = LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0))
+            Assert.Empty(folder.Nodes)
+            ' The last node of its folder leaves its folder selected, and the folder's list shown.
+            Assert.Same(folder, tree.SelectedNode)
+            Assert.Same(GetPrivate(form, "TabDatabaseComponentsList"), CType(GetPrivate(form, "TabDatabase"), TabControl).SelectedTab)
         Finally
             form.Dispose()
         End Try
