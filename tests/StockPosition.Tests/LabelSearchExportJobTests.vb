@@ -34,20 +34,11 @@ Public Class LabelSearchExportJobTests
         Assert.Equal(theName, Tree.SelectedNode.Text)
         For Each reason As String In reasons
             Dim row As Integer = Inputs.NewRowIndex
-            TypeCell(row, 1, "5") : TypeCell(row, 3, reason)
+            TypeCell(Inputs, row, 1, "5") : TypeCell(Inputs, row, 3, reason)
             Inputs.CurrentCell = Inputs.Rows(Inputs.NewRowIndex).Cells(1)
         Next
         Return Tree.SelectedNode.Tag.ToString()
     End Function
-
-    ''' <summary>Types theText into a cell as a user does, then moves to another cell of the same row.</summary>
-    Private Sub TypeCell(row As Integer, column As Integer, theText As String)
-        Inputs.CurrentCell = Inputs.Rows(row).Cells(column)
-        Inputs.BeginEdit(True)
-        Inputs.EditingControl.Text = theText
-        Inputs.NotifyCurrentCellDirty(True)
-        Inputs.CurrentCell = Inputs.Rows(row).Cells(If(column = 1, 2, 1))
-    End Sub
 
     ''' <summary>A new window on a database made with File > New, holding Bolt (input "Stock") then Nut (inputs "Stock", "Gift").</summary>
     Private Function TwoComponents() As String

@@ -35,15 +35,6 @@ Public Class StockJobTests
         Return GetPrivate(form, name)
     End Function
 
-    ''' <summary>Types theText into a cell as a user does, then moves to another cell of the same row.</summary>
-    Private Shared Sub TypeCell(theGrid As DataGridView, row As Integer, column As Integer, theText As String)
-        theGrid.CurrentCell = theGrid.Rows(row).Cells(column)
-        theGrid.BeginEdit(True)
-        theGrid.EditingControl.Text = theText
-        theGrid.NotifyCurrentCellDirty(True)
-        theGrid.CurrentCell = theGrid.Rows(row).Cells(If(column = 1, 2, 1))
-    End Sub
-
     ''' <summary>Leaves the current row for the row of a new entry.</summary>
     Private Shared Sub LeaveRow(theGrid As DataGridView)
         theGrid.CurrentCell = theGrid.Rows(theGrid.NewRowIndex).Cells(1)

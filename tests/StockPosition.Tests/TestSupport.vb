@@ -4,7 +4,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Shared by the tests: a clean preferences folder (HOME is set by test.runsettings), access to the
-''' form's private members, and answers to the modal dialogs a call opens.
+''' form's private members, answers to the modal dialogs a call opens, and typing into a grid's cell.
 ''' </summary>
 Public Module TestSupport
 
@@ -66,6 +66,15 @@ Public Module TestSupport
                                        Next
                                    End Sub
         answering.Start()
+    End Sub
+
+    ''' <summary>Types theText into a cell as a user does, then moves to another cell of the same row.</summary>
+    Public Sub TypeCell(theGrid As DataGridView, row As Integer, column As Integer, theText As String)
+        theGrid.CurrentCell = theGrid.Rows(row).Cells(column)
+        theGrid.BeginEdit(True)
+        theGrid.EditingControl.Text = theText
+        theGrid.NotifyCurrentCellDirty(True)
+        theGrid.CurrentCell = theGrid.Rows(row).Cells(If(column = 1, 2, 1))
     End Sub
 
     Public Function AllControls(parent As Control) As IEnumerable(Of Control)
