@@ -37,7 +37,7 @@ Public Class EAN13Barcode
             Return m_BarcodeText
         End Get
         Set
-            m_BarcodeText = value
+            Me.Value = value
         End Set
     End Property
 
@@ -155,9 +155,9 @@ Public Class EAN13Barcode
                 ErrorListMgnt.AddError("EAN13Barecode- unable to set barcode object without allocated graphic object.", True, False, True, True, LogEventManagement.TypeOfLog.Error)
             End If
 
-            ' The code is stored as given, without the length and digit checks of Value.
+            ' The code goes through the length and digit checks of Value.
             If (Len(theCodeEAN) > 0) Then
-                m_BarcodeText = theCodeEAN
+                Value = theCodeEAN
             End If
 
             m_ShowBarcodeText = showEANtext
@@ -235,8 +235,7 @@ Public Class EAN13Barcode
             Dim theTotal As Integer
             Dim Index As Integer = 11
             ' Digits are walked from the right, so the rightmost digit (index 11) gets weight 3
-            ' and the weights alternate 3, 1 leftwards. Text shorter than 12 characters raises
-            ' here, the method returns False and m_CheckSum keeps its previous value.
+            ' and the weights alternate 3, 1 leftwards. Value keeps the text at 12 digits.
             For Counter As Integer = 1 To 12
 
                 If Counter Mod 2 = 0 Then
@@ -423,6 +422,8 @@ Public Class EAN13Barcode
             theTextFormat.Alignment = StringAlignment.Center
 
             theEvent.Graphics.DrawString(XValue, theFont, theBrush, theTextRect, theTextFormat)
+            theTextFormat.Dispose()
+            theBrush.Dispose()
             theResult = True
 
         Catch ex As Exception
@@ -455,6 +456,9 @@ Public Class EAN13Barcode
             ' relies on this one.
             theEvent.Graphics.PageUnit = Drawing.GraphicsUnit.Millimeter
 
+            ' One brush for the bars and one for the spaces serve all 95 modules.
+            Dim theBarBrush As New SolidBrush(graphicBarcode.ForeColor)
+            Dim theSpaceBrush As New SolidBrush(graphicBarcode.BackColor)
             For Counter = 0 To 94
 
                 ' This stops painting when the bar string is shorter than 95, which happens when
@@ -469,18 +473,18 @@ Public Class EAN13Barcode
                         ' Modules 0–2, 45–49 and 92–94 are the start, middle and end marks. They
                         ' are drawn 1.65 mm longer than the data bars.
                         Case 0 To 2, 45 To 49, 92 To 94
-                            theEvent.Graphics.FillRectangle(New SolidBrush(graphicBarcode.ForeColor), DrawWidth + 0.5F, 1, 0.33F, 11.65F)
+                            theEvent.Graphics.FillRectangle(theBarBrush, DrawWidth + 0.5F, 1, 0.33F, 11.65F)
                         Case Else
-                            theEvent.Graphics.FillRectangle(New SolidBrush(graphicBarcode.ForeColor), DrawWidth + 0.5F, 1, 0.33F, 10)
+                            theEvent.Graphics.FillRectangle(theBarBrush, DrawWidth + 0.5F, 1, 0.33F, 10)
                     End Select
                 ElseIf (BarcodeValue.Chars(Counter) = "0") Then
                     Select Case Counter
                         Case 0 To 2, 45 To 49, 92 To 94
                             ' Spaces are filled with BackColor, so anything already under a space
                             ' is painted over.
-                            theEvent.Graphics.FillRectangle(New SolidBrush(graphicBarcode.BackColor), DrawWidth + 0.5F, 1, 0.33F, 11.65F)
+                            theEvent.Graphics.FillRectangle(theSpaceBrush, DrawWidth + 0.5F, 1, 0.33F, 11.65F)
                         Case Else
-                            theEvent.Graphics.FillRectangle(New SolidBrush(graphicBarcode.BackColor), DrawWidth + 0.5F, 1, 0.33F, 10)
+                            theEvent.Graphics.FillRectangle(theSpaceBrush, DrawWidth + 0.5F, 1, 0.33F, 10)
                     End Select
                 End If
 
@@ -490,6 +494,8 @@ Public Class EAN13Barcode
                 DrawWidth += 0.3
 
             Next
+            theBarBrush.Dispose()
+            theSpaceBrush.Dispose()
 
             theResult = True
 
@@ -540,6 +546,7 @@ Public Class EAN13Barcode
             ' those units.
             theGraphics.PageUnit = System.Drawing.GraphicsUnit.Display
             theGraphics.DrawImage(theBitmap, theNewBounds)
+            theBitmap.Dispose()
             theResult = True
 
         Catch ex As Exception

@@ -55,6 +55,23 @@ Public Class BarcodeTests
         End Using
     End Sub
 
+    ''' <summary>EAN13Barcode paints a full 13-digit code as the 12 digits before its check digit.</summary>
+    <Fact>
+    Public Sub EAN13BarcodePaintsAFullCodeAsItsTwelveFirstDigits()
+        Dim painted As New List(Of Bitmap)
+        For Each code In {"400638133393", "4006381333931"}
+            Using box As New PictureBox With {.Size = New Size(160, 60)}
+                Dim bmp As New Bitmap(box.Width, box.Height)
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    Assert.True(New StockPosition.EAN13Barcode(box, code).EAN13BarcodePaint(New PaintEventArgs(g, box.ClientRectangle)))
+                End Using
+                painted.Add(bmp)
+            End Using
+        Next
+        Assert.True(DarkPixels(painted(0)) > 0)
+        Assert.True(Enumerable.Range(0, 160 * 60).All(Function(i) painted(0).GetPixel(i Mod 160, i \ 160) = painted(1).GetPixel(i Mod 160, i \ 160)))
+    End Sub
+
     ''' <summary>Save As, answered with a PNG path, writes a PNG holding the bars.</summary>
     <Fact>
     Public Sub SaveAsWritesThePngOfTheBarcode()
