@@ -208,7 +208,7 @@ Partial Public Class MainForm
                                 theComponentValues.SetValue(theDataRowImported(5).ToString, 2)
                             End If
                             theComponentValues.SetValue("", 3)
-                            If InStr(theDataRowImported(15).ToString, "]|[") > 0 AndAlso
+                            If Split(theDataRowImported(15).ToString, "]|[").Length > 2 AndAlso
                                IsDate(Split(theDataRowImported(15).ToString, "]|[")(2)) Then
                                 theComponentValues.SetValue(Split(theDataRowImported(15).ToString, "]|[")(2), 3)
                             End If
@@ -240,8 +240,9 @@ Partial Public Class MainForm
 
                         Case 1      ' Domain
 
-                            ' Update the domain when that is empty only 
-                            If CInt(theDataRowImported(4).ToString) = 0 And CInt(theDataRowImported(9).ToString) = 0 Then
+                            ' Update the domain when that is empty only. Val reads an empty or
+                            ' non-numeric quantity or price as 0.
+                            If Val(theDataRowImported(4).ToString) = 0 And Val(theDataRowImported(9).ToString) = 0 Then
 
                                 Dim theDictionry As New Dictionary(Of String, String)
 
@@ -343,9 +344,10 @@ Partial Public Class MainForm
                                                     GetPreferences(FileMenuItemExportXML.Name.ToString(), DefaultMainDir),
                                                     True, LogActivity)
             OpenFolderAfterBackup = False
-            If DialogYesNo(GetFormMessage(TheFormName, 49), Nothing, MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
-                OpenFolderAfterBackup = True
-            End If
+            Select Case DialogYesNo(GetFormMessage(TheFormName, 49), Nothing, MsgBoxStyle.YesNoCancel)
+                Case MsgBoxResult.Yes : OpenFolderAfterBackup = True
+                Case MsgBoxResult.Cancel : Exit Try
+            End Select
 
             Busy(LabelStatusInfo, FileMenuItemExport.Text & " " & FileMenuItemExportXML.Text & " " & theTargetDirectory)
             If SQLiteData.SQLiteExportXML(DefaultDatabase, DefaultPassword, theTargetDirectory, Nothing, OpenFolderAfterBackup) Then

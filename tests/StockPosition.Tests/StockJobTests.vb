@@ -259,11 +259,14 @@ Public Class StockJobTests
             Dim header As String = String.Join(";", Enumerable.Range(60, 17).Select(Function(n) LibraryGlobal.LanguageMgnt.GetFormMessage("MainForm", n)))
             Dim csv As String = Path.Combine(Path.GetDirectoryName(db), "stk.csv")
             File.WriteAllLines(csv, {header,
+                                     "Bolt;1;;Shelf B;;;;;;;;;;;;;",
                                      "Bolt;-1;;;5;2026-01-05;Bought;Shop;;10;;;;;;;",
                                      "Bolt;0;;;2;2026-01-06;Used;;Workshop;0;;;;;;x]|[y]|[2026-02-01;"})
             Answer(ChooseFile(csv), Press("OK"))
             CType(GetPrivate(form, "FileMenuItemImportSTK"), ToolStripItem).PerformClick()
 
+            ' A domain row with no quantity nor price updates the component's place.
+            Assert.Equal({"Shelf B"}, Stored("Components", "warehouse", id))
             Assert.Equal({"5|Bought|Shop"}, Stored("ComponentsIn", "quantity,reason,supplier", id))
             Dim output As String() = Stored("ComponentsOut", "quantity,autoout,reason,consumer", id).Single().Split("|"c)
             Assert.Equal({"2", "Used", "Workshop"}, {output(0), output(2), output(3)})
