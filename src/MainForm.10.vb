@@ -362,6 +362,9 @@ Partial Public Class MainForm
 
 #Region "Component Picture"
 
+    ' The picture link asked for last; a download of an older link is not shown.
+    Private lastPictureLink As String = Nothing
+
     ''' <summary>
     ''' Runs on a worker thread. Invoke hands the file and target PictureBox to resultDelegate on
     ''' the UI thread and blocks until it returns.
@@ -374,7 +377,7 @@ Partial Public Class MainForm
                     Dim fichierComplet As String = HttpGetPostMgnt.SimplyFileDownload(args.theURI, Nothing)
                     ' If the download yields no existing file, nothing is shown and no error is
                     ' logged.
-                    If System.IO.File.Exists(fichierComplet) Then
+                    If System.IO.File.Exists(fichierComplet) AndAlso args.theURI = lastPictureLink Then
                         Invoke(resultDelegate, fichierComplet, args.thePict)
                     End If
                 End If
@@ -390,6 +393,7 @@ Partial Public Class MainForm
             ' link is empty or still loading.
             PictureOfStock.Image = Nothing
             PictureOfStock.ImageLocation = Nothing
+            lastPictureLink = TextLinkImageComponent.Text
             If Len(TextLinkImageComponent.Text) <= 0 Then Return
             LogIt("Loading picture's component: " & TextLinkImageComponent.Text, False)
             ' An existing local path loads synchronously; anything else is treated as a web

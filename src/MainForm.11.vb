@@ -63,11 +63,13 @@ Partial Public Class MainForm
             TextLinkWebComponent.Text = arrContent.Item(13)
 
             ' The barcode column holds "text]|[tag". Split always returns at least one element, so
-            ' theArray(0) exists even without a separator. The Tag is only set when a second part
-            ' is present.
+            ' theArray(0) exists even without a separator. Without a second part the Tag falls back
+            ' to EAN-13, as for items with no stored type.
             theArray = Split(arrContent.Item(3), "]|[")
             If theArray.Length > 1 Then
                 TextBarCodeComponent.Tag = theArray(1)
+            Else
+                TextBarCodeComponent.Tag = "EAN-13"
             End If
             TextBarCodeComponent.Text = theArray(0)
 

@@ -242,6 +242,8 @@ Partial Public Class MainForm
 
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- display system information operation failed.|" & ex.Message)
+        Finally
+            BusyMgnt.NotBusy()
         End Try
     End Sub
     Private Sub HelpMenuItemManual_Click(sender As Object, e As EventArgs) Handles HelpMenuItemManual.Click

@@ -398,6 +398,8 @@ Partial Public Class MainForm
                 ToolBarTreeSearchBarcode.BackColor = Color.White
                 Exit Sub
             End If
+            ' White again until this text reaches a node.
+            ToolBarTreeSearchBarcode.BackColor = Color.White
             ' The whole components table is read again on each text change. Only field 0 of the
             ' barcode column must equal the box text exactly.
             theFullList = SQLiteData.GetSQLiteColumnContentList(DefaultDatabase, DefaultPassword, TableComponents, "componentid,barcode", Nothing, Nothing)

@@ -358,7 +358,7 @@ Partial Public Class MainForm
             ' With no selected node there is no record to save, so Save is left as it is.
             If Me.TreeViewData.SelectedNode Is Nothing Then Exit Sub
 
-            Me.ToolBarDescriptionLinkImage.Enabled = File.Exists(Me.TextLinkImageComponent.Text)
+            Me.ToolBarDescriptionLinkImage.Enabled = File.Exists(Me.TextLinkImageComponent.Text) Or Me.TextLinkImageComponent.Text.StartsWith("http")
 
             Me.ToolBarComponentDetailsSave.Enabled = True
 

@@ -102,8 +102,8 @@ Partial Public Class MainForm
 
         Try
 
-            ' Hidden first so the picture shows again only when Encode returns an image. On a
-            ' failed or thrown encode it stays hidden.
+            ' Hidden first so the picture shows again only when Encode returns an image or its text
+            ' is drawn instead. On a thrown encode it stays hidden.
             PictureBarcode.Visible = False
             If aType <> Nothing Then
 
@@ -125,6 +125,7 @@ Partial Public Class MainForm
                         PictureBarcode.Image = Nothing
                         ' With no image, the raw barcode text is drawn in the box instead, so the
                         ' user still sees the value.
+                        PictureBarcode.Visible = True
                         Call GraphicsMgnt.TextToPictureBox(PictureBarcode, TextBarCodeComponent.Text, 12, "Microsoft Sans Serif", 5, 5, 0)
 
                         ' Callers that render while the user is typing pass False, so partial
@@ -262,7 +263,7 @@ Partial Public Class MainForm
         Try
 
             If TreeViewData.SelectedNode Is Nothing Then Exit Sub
-            If Len(TextBarCodeComponent.Text) < 0 Then Exit Sub
+            If Len(TextBarCodeComponent.Text) <= 0 Then Exit Sub
             If TextBarCodeComponent.Tag Is Nothing Then TextBarCodeComponent.Tag = "EAN-13"
 
             theBarCode = New Barcode()

@@ -225,10 +225,8 @@ Partial Public Class MainForm
                 lvalue = CDate(lRow.Cells(ColReminderIn.Index).Value)
             End If
             If DialogDateSelection(lvalue, 1, Nothing, LogActivity, Nothing) Then
-                ' Now.AddDays(1) keeps the current time of day. At 10:00 on day N, a date on day
-                ' N+1 with no time part falls below day N+1 at 10:00 and is rejected, while day
-                ' N+2 passes.
-                If lvalue >= Now.AddDays(1) Then
+                ' The reminder must fall on tomorrow or later, whatever its time of day.
+                If lvalue >= Now.Date.AddDays(1) Then
                     ' Stored as a short date string in the current culture.
                     lRow.Cells(ColReminderIn.Index).Value = lvalue.ToShortDateString
                     ' As with notes, the grid keeps the new reminder even when the check below

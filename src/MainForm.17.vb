@@ -75,6 +75,8 @@ Partial Public Class MainForm
                     Call LogIt("Deleting Input record from current database: " & ListMgnt.ListToString(GridViewMgnt.GetRowToTable(DataGridComponentIn.Rows(I))), False)
                 Else
                     Call LogIt("Deleting Input record in database operation failed: " & ListMgnt.ListToString(GridViewMgnt.GetRowToTable(DataGridComponentIn.Rows(I))), False)
+                    ' The row stays shown while its record stays stored.
+                    Continue For
                 End If
                 DataGridComponentIn.Rows.Remove(DataGridComponentIn.Rows(I))
             Next
@@ -452,8 +454,8 @@ Partial Public Class MainForm
         Try
 
             ' This runs before the grid removes the row; setting Cancel keeps both the row and the
-            ' record.
-            Dim theId = e.Row.Cells(ColInId.Index).Value.ToString
+            ' record. A row that was never stored has no id.
+            Dim theId = "" & e.Row.Cells(ColInId.Index).Value
 
             If Not DialogMgnt.DialogTrueFalse(LanguageMgnt.currentLanguage.GetMessage(18)) Then
                 e.Cancel = True
@@ -462,6 +464,7 @@ Partial Public Class MainForm
 
             If Not SQLiteData.SQLiteDeleteRecord(DefaultDatabase, DefaultPassword, TableComponentsIn, ColID, theId) Then
                 ErrorListMgnt.AddError("StockPosition- deleting Input Component row from database operation failed." & "|" & theId)
+                e.Cancel = True
                 Exit Sub
             End If
 

@@ -436,9 +436,9 @@ Partial Public Class MainForm
                     Else
                         LogIt("Deleting Output record in database operation failed: " &
                                  ListMgnt.ListToString(GridViewMgnt.GetRowToTable(DataGridComponentOut.Rows(index)), ";"))
+                        ' The row stays shown while its record stays stored.
+                        Continue For
                     End If
-                    ' The grid row is removed whether or not the database delete succeeded. A
-                    ' failure is only logged.
                     DataGridComponentOut.Rows.Remove(DataGridComponentOut.Rows(index))
                 Next
 

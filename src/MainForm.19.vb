@@ -291,15 +291,16 @@ Partial Public Class MainForm
 
     Private Sub DataGridComponentOut_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles DataGridComponentOut.UserDeletingRow
         Try
-            ' The id is read before the confirmation. Declining cancels the grid deletion and
-            ' leaves the database untouched. A failed database delete is only logged, and the grid
-            ' deletion is not cancelled.
-            Dim stmpid As String = e.Row.Cells(ColOutId.Index).Value.ToString
+            ' The id is read before the confirmation; a row that was never stored has none.
+            ' Declining cancels the grid deletion and leaves the database untouched, and so does a
+            ' failed database delete.
+            Dim stmpid As String = "" & e.Row.Cells(ColOutId.Index).Value
             If Not DialogTrueFalse(LanguageMgnt.currentLanguage.GetMessage(18)) Then
                 e.Cancel = True
             Else
                 If Not SQLiteDeleteRecord(DefaultDatabase, DefaultPassword, TableComponentsOut, ColID, stmpid) Then
                     ErrorListMgnt.AddError("StockPosition- deleting Output Component row from database operation failed." & "|" & stmpid)
+                    e.Cancel = True
                 End If
             End If
         Catch ex As Exception

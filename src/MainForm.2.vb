@@ -92,9 +92,12 @@ Partial Public Class MainForm
             ' Loading prefs...
             Dim defaultPrefsDir As String = CheckPath(CheckPath(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), False, Nothing) & My.Application.Info.Title, False, Nothing)
             If Not Directory.Exists(defaultPrefsDir) Then
-                If Directory.CreateDirectory(defaultPrefsDir) Is Nothing Then
+                ' A folder that cannot be created throws; the program's own folder is used instead.
+                Try
+                    Directory.CreateDirectory(defaultPrefsDir)
+                Catch ex As Exception
                     defaultPrefsDir = CheckPath(Application.StartupPath, False, Nothing)
-                End If
+                End Try
             End If
             DefaultMainDir = defaultPrefsDir
             errLoc = 30
@@ -219,7 +222,7 @@ Partial Public Class MainForm
                     ' and createLocalMessage is set so the labels get written to the language
                     ' file.
                     If Not CheckCountryAndForm(currentLanguage.currentCountry, Me.Name, False, False) Then
-                        errLoc = 33
+                        errLoc = 83
                         SplashScreenBusy(GetFormMessage(TheFormName, 50, Nothing, False))
                         If Not GetObjectForm(Me, components, Nothing, False, False) Then
                             LogIt("Unable to force current Form's labels loading: " & Me.Name, False)

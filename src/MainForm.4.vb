@@ -189,7 +189,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Inserts a new component row and returns its new id. Nothing is returned when the label is
-    ''' empty or the write fails.
+    ''' empty or the write fails or throws.
     ''' </summary>
     Private Function SetComponentValues(theLabel As String, Optional theIcon As String = Nothing, Optional theColor As String = Nothing) As String
         Dim vReturn As String = Nothing
@@ -250,6 +250,7 @@ Partial Public Class MainForm
             End If
 
         Catch ex As Exception
+            vReturn = Nothing
             ErrorListMgnt.AddError(InfoLabel & "- setting Component values operation failed: " & theLabel & "|" & ex.Message)
         End Try
         Return vReturn

@@ -144,7 +144,7 @@ Partial Public Class MainForm
 
                                             If TooOldList IsNot Nothing And theNode.Tag IsNot Nothing Then
 
-                                                TooOldList.Add(theNode.Text, theTableContent(7) & "]|[" & theNode.Tag.ToString)
+                                                TooOldList(theNode.Text) = theTableContent(7) & "]|[" & theNode.Tag.ToString
 
                                             End If
 
@@ -209,7 +209,7 @@ Partial Public Class MainForm
 
                                                 If LowQuantityTested IsNot Nothing And theNode.Tag IsNot Nothing Then
 
-                                                    LowQuantityTested.Add(theNode.Text, theMinQ & " / " & theCalculQ & "]|[" & theNode.Tag.ToString)
+                                                    LowQuantityTested(theNode.Text) = theMinQ & " / " & theCalculQ & "]|[" & theNode.Tag.ToString
 
                                                 End If
 

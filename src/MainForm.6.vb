@@ -58,7 +58,7 @@ Partial Public Class MainForm
     End Sub
     ''' <summary>
     ''' Writes the options to the SQLite table and to the backup settings of the preference, log and
-    ''' language objects. Returns False if any step throws.
+    ''' language objects. Returns False if the options table is not written or any step throws.
     ''' </summary>
     Private Function SaveDBoptionValues() As Boolean
         SaveDBoptionValues = False
@@ -110,7 +110,7 @@ Partial Public Class MainForm
             MyDictionaryList.Add(CheckBoxDatabaseAlertLowQuantity.Name, CheckBoxDatabaseAlertLowQuantity.Checked.ToString)
 
 
-            SaveDBoptionValues = LibrarySQLite.SQLiteData.SetSQListRecords(DefaultDatabase, DefaultPassword, TableOptions, MyDictionaryList, "columnlabel", "columnvalue", True)
+            Dim isWritten As Boolean = LibrarySQLite.SQLiteData.SetSQListRecords(DefaultDatabase, DefaultPassword, TableOptions, MyDictionaryList, "columnlabel", "columnvalue", True)
 
 
             Dim ObjXmlMgnt As XmlDataMgnt.XmlMgnt
@@ -162,7 +162,7 @@ Partial Public Class MainForm
             Call SetPreferences("BackupMonth", CheckBoxDatabaseAutoBackupMonth.Checked, "Backup")
             Call SetPreferences("BackupFolder", DatabaseBackupFolderText.Text, "Backup")
 
-            SaveDBoptionValues = True
+            SaveDBoptionValues = isWritten
         Catch conflict As Exception
             Dim msg As String = "StockPosition- saving Option values operation failed."
             msg &= "|" & conflict.Message

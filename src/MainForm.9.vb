@@ -9,8 +9,8 @@ Partial Public Class MainForm
 	Private Sub DataGridComponents_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DataGridComponents.RowsAdded
 		Try
 			' The three specific-view buttons share one enabled state, taken from the row count of
-			' DataGridComponentIn.
-			ToolBarAllComponentsSpecificVueList.Enabled = DataGridComponentIn.Rows.Count > 0
+			' DataGridComponents.
+			ToolBarAllComponentsSpecificVueList.Enabled = DataGridComponents.Rows.Count > 0
 			' Interval and Limit copy the List button, so all three switch together.
 			ToolBarAllComponentsSpecificVueInterval.Enabled = ToolBarAllComponentsSpecificVueList.Enabled
 			ToolBarAllComponentsSpecificVueLimit.Enabled = ToolBarAllComponentsSpecificVueList.Enabled
@@ -22,7 +22,7 @@ Partial Public Class MainForm
 	Private Sub DataGridComponents_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DataGridComponents.RowsRemoved
 		Try
 			' Same rule as on row addition, so removing the last row disables the three buttons.
-			ToolBarAllComponentsSpecificVueList.Enabled = DataGridComponentIn.Rows.Count > 0
+			ToolBarAllComponentsSpecificVueList.Enabled = DataGridComponents.Rows.Count > 0
 			ToolBarAllComponentsSpecificVueInterval.Enabled = ToolBarAllComponentsSpecificVueList.Enabled
 			ToolBarAllComponentsSpecificVueLimit.Enabled = ToolBarAllComponentsSpecificVueList.Enabled
 		Catch ex As Exception

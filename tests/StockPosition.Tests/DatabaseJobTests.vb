@@ -151,7 +151,8 @@ Public Class DatabaseJobTests
     Public Sub ReopenedDatabaseIsBackedUpWithItsOwnOptions()
         Dim dir As String = FreshStart()
         Dim copies As String = Directory.CreateDirectory(Path.Combine(dir, "copies")).FullName
-        NewDatabase(Path.Combine(dir, "kept.db"))
+        Dim db As String = Path.Combine(dir, "kept.db")
+        NewDatabase(db)
         Try
             ' Options: backups in another folder, five rotating copies.
             Tree().SelectedNode = Tree().Nodes(0).Nodes(1)
@@ -165,6 +166,15 @@ Public Class DatabaseJobTests
 
             Dim expected As String() = {"kept.db.1", "kept.db.2", "kept.db.3", "kept.db.4", "kept.db.5", "kept_" & Now.Month.ToString("00") & ".bak"}
             Assert.Equal(expected, Directory.GetFiles(copies).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal))
+
+            ' Options that cannot be written, the file being gone, keep the user's change and OK
+            ' for another try.
+            File.Move(db, db & ".gone")
+            Tree().SelectedNode = Tree().Nodes(0).Nodes(1)
+            CType(GetPrivate(form, "OptionNumberAutoBackup"), TrackBar).Value = 4
+            CType(GetPrivate(form, "ButtonOkOption"), Button).PerformClick()
+            Assert.Equal(4, CType(GetPrivate(form, "OptionNumberAutoBackup"), TrackBar).Value)
+            Assert.True(CType(GetPrivate(form, "ButtonOkOption"), Button).Enabled)
         Finally
             form.Dispose()
         End Try

@@ -43,6 +43,27 @@ Public Class StartJobTests
     End Sub
 
     <Fact>
+    Public Sub PreferencesGoToTheProgramsFolderWhenTheirOwnCannotBeMade()
+        FreshStart()
+        ' A file stands where the preferences folder would be made.
+        File.WriteAllText(PrefsDir, "")
+        Dim programDir As String = Application.StartupPath
+        Dim before As String() = Directory.GetFileSystemEntries(programDir)
+        Dim form As StockPosition.MainForm = Nothing
+        Try
+            form = StartMainForm()
+            Assert.Equal(FileSystemLib.CheckPath(programDir), GetPrivate(form, "DefaultMainDir"))
+            Assert.True(File.Exists(Path.Combine(programDir, "Preferences.xml")))
+        Finally
+            If form IsNot Nothing Then form.Dispose()
+            File.Delete(PrefsDir)
+            For Each entry As String In Directory.GetFileSystemEntries(programDir).Except(before)
+                If Directory.Exists(entry) Then Directory.Delete(entry, True) Else File.Delete(entry)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub StatusOptionsAndWindowSizeAreReadBackAtTheNextStart()
         FreshStart()
         Dim form As StockPosition.MainForm = StartMainForm()

@@ -160,16 +160,21 @@ Public Class StockJobTests
     Public Sub DeletedComponentLeavesTheTreeAtOnce()
         Dim id As String = AddComponent("Bolt")
         Try
+            ' The folder's list shows Bolt before Bolt is deleted from its own card.
+            Dim tree As TreeView = GetPrivate(form, "TreeViewData")
+            Dim folder As TreeNode = LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0))
+            tree.SelectedNode = folder
+            tree.SelectedNode = folder.Nodes(0)
             Answer(Press("Yes"))
             CType(GetPrivate(form, "ToolBarTreeDelete"), ToolStripItem).PerformClick()
 
             Assert.Empty(Stored("Components", "namelabel", id))
-            Dim tree As TreeView = GetPrivate(form, "TreeViewData")
-            Dim folder As TreeNode = LibraryGlobal.TreeMgnt.SearchNodeChildImage("ComponentFolder", tree.Nodes(0))
             Assert.Empty(folder.Nodes)
-            ' The last node of its folder leaves its folder selected, and the folder's list shown.
+            ' The last node of its folder leaves its folder selected, and the folder's list shown,
+            ' empty, with its view buttons off.
             Assert.Same(folder, tree.SelectedNode)
             Assert.Same(GetPrivate(form, "TabDatabaseComponentsList"), CType(GetPrivate(form, "TabDatabase"), TabControl).SelectedTab)
+            Assert.False(CType(GetPrivate(form, "ToolBarAllComponentsSpecificVueList"), ToolStripItem).Enabled)
         Finally
             form.Dispose()
         End Try
@@ -215,6 +220,26 @@ Public Class StockJobTests
 
             Assert.True(taken)
             Assert.Equal(before, Stored("Components", "alertdate", id))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReminderOfTomorrowIsStoredOnAnInput()
+        Dim id As String = AddComponent("Bolt")
+        Try
+            Dim inputs As DataGridView = Grid("DataGridComponentIn")
+            TypeCell(inputs, 0, 1, "5") : LeaveRow(inputs)
+            inputs.ClearSelection()
+            inputs.Rows(0).Selected = True
+            Answer(Sub(theDialog)
+                       AllControls(theDialog).OfType(Of DateTimePicker)().Single().Value = Today.AddDays(1)
+                       Press("OK")(theDialog)
+                   End Sub)
+            CType(GetPrivate(form, "ToolBarComponentInRemind"), ToolStripItem).PerformClick()
+
+            Assert.Equal(Today.AddDays(1), CDate(Stored("ComponentsIn", "reminder", id).Single()))
         Finally
             form.Dispose()
         End Try
