@@ -595,20 +595,20 @@ Partial Public Class MainForm
 
         ' Set before the Try and always reset in the Finally.
         StopTimer = True
-        Dim exportDir As String
+        Dim importDir As String
 
         Try
 
             ' The import folder is read from and saved under the Export CSV menu item's key, so
             ' import and export share the last folder.
-            exportDir = DialogMgnt.DialogFolderSelect(LanguageMgnt.GetFormMessage(TheFormName, 34), Environment.SpecialFolder.Desktop, PreferencesMgnt.GetPreferences(FileMenuItemExportCSV.Name.ToString, DefaultMainDir, "Global"), True, LogActivity)
-            BusyMgnt.Busy(LabelStatusInfo, FileMenuItemImport.Text & " " & FileMenuItemImportSTP.Text & " " & exportDir)
+            importDir = DialogMgnt.DialogFolderSelect(LanguageMgnt.GetFormMessage(TheFormName, 34), Environment.SpecialFolder.Desktop, PreferencesMgnt.GetPreferences(FileMenuItemExportCSV.Name.ToString, DefaultMainDir, "Global"), True, LogActivity)
+            BusyMgnt.Busy(LabelStatusInfo, FileMenuItemImport.Text & " " & FileMenuItemImportSTP.Text & " " & importDir)
 
             ' Import data base
-            If SQLiteData.SQLiteImportCSV(DefaultDatabase, DefaultPassword, exportDir, ";", {TableOptions, TableProperties, "OptionsProducts", "OptionsComponents"}, {ColID, ComponentID, ProductID}, {"productid]|[Products", "componentid]|[Components"}) Then
+            If SQLiteData.SQLiteImportCSV(DefaultDatabase, DefaultPassword, importDir, ";", {TableOptions, TableProperties, "OptionsProducts", "OptionsComponents"}, {ColID, ComponentID, ProductID}, {"productid]|[Products", "componentid]|[Components"}) Then
 
                 ' Save import directory
-                PreferencesMgnt.SetPreferences(FileMenuItemExportCSV.Name.ToString, exportDir, "Global")
+                PreferencesMgnt.SetPreferences(FileMenuItemExportCSV.Name.ToString, importDir, "Global")
 
                 ' Reload tree
                 Dim theCurrentNode As TreeNode = TreeMgnt.SearchNodeChildImage(cIcoComponentFolder, TreeViewData.Nodes.Item(0))

@@ -48,11 +48,11 @@ Partial Public Class MainForm
 
             If BuildDefaultDataTree(theDBfile, theKey) Then
 
-                'Search the images folder
-                Dim ImageFoldernode As TreeNode = TreeMgnt.SearchNodeChildImage(cIcoProductFolder, TreeViewData.Nodes(0), True)
+                'Search the products folder
+                Dim ProductFolderNode As TreeNode = TreeMgnt.SearchNodeChildImage(cIcoProductFolder, TreeViewData.Nodes(0), True)
 
-                'Search the product folder
-                Dim ProductFoldernode As TreeNode = TreeMgnt.SearchNodeChildImage(cIcoComponentFolder, TreeViewData.Nodes(0), True)
+                'Search the components folder
+                Dim ComponentFolderNode As TreeNode = TreeMgnt.SearchNodeChildImage(cIcoComponentFolder, TreeViewData.Nodes(0), True)
 
                 If LicenceKeyManagement.AdvertizingView Then
 
@@ -60,14 +60,14 @@ Partial Public Class MainForm
 
                 ElseIf ButtonStatusLoadWeb.Checked Then
 
-                    'Display the images folder if exists, else the products folder
-                    If ImageFoldernode IsNot Nothing Then
+                    'Display the products folder if exists, else the components folder
+                    If ProductFolderNode IsNot Nothing Then
 
-                        TreeViewData.SelectedNode = ImageFoldernode
+                        TreeViewData.SelectedNode = ProductFolderNode
 
-                    ElseIf ProductFoldernode IsNot Nothing Then
+                    ElseIf ComponentFolderNode IsNot Nothing Then
 
-                        TreeViewData.SelectedNode = ProductFoldernode
+                        TreeViewData.SelectedNode = ComponentFolderNode
 
                     End If
 
@@ -108,20 +108,20 @@ Partial Public Class MainForm
                     Dim LowQuantityTested As SortedList(Of String, String) = Nothing
 
                     'To be as quicker as possible, in this part of code, we are direct access database to avoid for each Stock product record to manage duplicate node fullpath valuestock values book
-                    If ImageFoldernode IsNot Nothing Then
+                    If ProductFolderNode IsNot Nothing Then
 
-                        ImageFoldernode.GetNodeCount(False)
+                        ProductFolderNode.GetNodeCount(False)
 
                     End If
 
-                    If ProductFoldernode IsNot Nothing AndAlso ProductFoldernode.GetNodeCount(False) > 0 Then
+                    If ComponentFolderNode IsNot Nothing AndAlso ComponentFolderNode.GetNodeCount(False) > 0 Then
 
                         Dim theTableContent As Dictionary(Of Integer, String) = Nothing
 
                         Dim theMinQ As Decimal = 0D
                         Dim theCalculQ As Decimal = 0D
 
-                        For Each theNode As TreeNode In ProductFoldernode.Nodes
+                        For Each theNode As TreeNode In ComponentFolderNode.Nodes
 
                             'Get link Table Product data database information
                             If theNode.Tag IsNot Nothing AndAlso Len(theNode.Tag.ToString) > 0 Then
@@ -230,7 +230,7 @@ Partial Public Class MainForm
                     'There are list
                     If TooOldList IsNot Nothing Or LowQuantityList IsNot Nothing Then
 
-                        Dim theSelected As String = DialogMgnt.DialogDoubleList(LowQuantityList, ProductFoldernode.Text, LanguageMgnt.GetFormMessage(TheFormName, 16), TooOldList, If(ImageFoldernode IsNot Nothing, ImageFoldernode.Text, ""))
+                        Dim theSelected As String = DialogMgnt.DialogDoubleList(LowQuantityList, ComponentFolderNode.Text, LanguageMgnt.GetFormMessage(TheFormName, 16), TooOldList, If(ProductFolderNode IsNot Nothing, ProductFolderNode.Text, ""))
 
                         If Len(theSelected) > 0 Then
 
@@ -250,7 +250,7 @@ Partial Public Class MainForm
 
                     If TooOldTested IsNot Nothing Or LowQuantityTested IsNot Nothing Then
 
-                        Dim theSelected As String = DialogMgnt.DialogDoubleList(LowQuantityTested, ProductFoldernode.Text, LanguageMgnt.GetFormMessage(TheFormName, 17), TooOldTested, If(ImageFoldernode IsNot Nothing, ImageFoldernode.Text, ""))
+                        Dim theSelected As String = DialogMgnt.DialogDoubleList(LowQuantityTested, ComponentFolderNode.Text, LanguageMgnt.GetFormMessage(TheFormName, 17), TooOldTested, If(ProductFolderNode IsNot Nothing, ProductFolderNode.Text, ""))
 
                         If Len(theSelected) > 0 Then
 

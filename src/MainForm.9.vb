@@ -45,7 +45,7 @@ Partial Public Class MainForm
 		' ----------------------------------------------------------------------------------------	
 		Dim theEmpty As Boolean = False
 		'---------------------------------------------------------------------------
-		Dim titleAxes As Legend = ChartComponents.Legends(0)
+		Dim theLegend As Legend = ChartComponents.Legends(0)
 
 		Dim theList As SortedList(Of String, Integer) = Nothing
 		Try
@@ -56,18 +56,18 @@ Partial Public Class MainForm
 			' order. Equal cell texts share one counter.
 			theList = New SortedList(Of String, Integer)
 			ChartComponents.Series(0).Points.Clear()
-			titleAxes.CustomItems.Clear()
-			titleAxes.Title = DataGridComponents.Columns(colChart).HeaderText
-			titleAxes.TitleFont = New Font(titleAxes.Font.Name, 12)
-			titleAxes.Docking = Docking.Top
-			titleAxes.IsTextAutoFit = True
-			titleAxes.BorderWidth = 1
-			titleAxes.BorderDashStyle = ChartDashStyle.Solid
-			titleAxes.BorderColor = Color.Black
-			titleAxes.BackColor = Color.White
-			titleAxes.IsDockedInsideChartArea = True
-			titleAxes.LegendItemOrder = LegendItemOrder.SameAsSeriesOrder
-			titleAxes.Font = New Font(titleAxes.Font.Name, 10)
+			theLegend.CustomItems.Clear()
+			theLegend.Title = DataGridComponents.Columns(colChart).HeaderText
+			theLegend.TitleFont = New Font(theLegend.Font.Name, 12)
+			theLegend.Docking = Docking.Top
+			theLegend.IsTextAutoFit = True
+			theLegend.BorderWidth = 1
+			theLegend.BorderDashStyle = ChartDashStyle.Solid
+			theLegend.BorderColor = Color.Black
+			theLegend.BackColor = Color.White
+			theLegend.IsDockedInsideChartArea = True
+			theLegend.LegendItemOrder = LegendItemOrder.SameAsSeriesOrder
+			theLegend.Font = New Font(theLegend.Font.Name, 10)
 
 			For Each t As DataGridViewRow In DataGridComponents.Rows
 				' A cell whose Value is Nothing throws here. The Catch logs it and the chart stays
@@ -100,9 +100,9 @@ Partial Public Class MainForm
 					aLegend = New LegendItem
 					' An empty key gets message 94 followed by the legend title, so blank cells
 					' still get a readable label.
-					aLegend.Name = If(Len(theKey) > 0, theKey, LanguageMgnt.GetMessage(94) & titleAxes.Title) & " : " & StringMgnt.DecimalToString(thePercent, 2, True) & "%"
+					aLegend.Name = If(Len(theKey) > 0, theKey, LanguageMgnt.GetMessage(94) & theLegend.Title) & " : " & StringMgnt.DecimalToString(thePercent, 2, True) & "%"
 					aLegend.Color = theData.Color
-					titleAxes.CustomItems.Add(aLegend)
+					theLegend.CustomItems.Add(aLegend)
 				Next
 			End If
 		Catch ex As Exception
@@ -134,7 +134,7 @@ Partial Public Class MainForm
 		' ----------------------------------------------------------------------------------------	
 		Dim theEmpty As Boolean = False
 		'---------------------------------------------------------------------------
-		Dim titleAxes As Legend = ChartComponents.Legends(0)
+		Dim theLegend As Legend = ChartComponents.Legends(0)
 		Try
 			Dim theTotal As Decimal = GridViewMgnt.SumDecOfDGVcolumun(DataGridComponents, colChart)
 			' A zero or negative total is replaced by 1 to avoid dividing by zero. Each share then
@@ -142,23 +142,23 @@ Partial Public Class MainForm
 			' the real sum.
 			If theTotal <= 0D Then theTotal = 1
 			ChartComponents.Series(0).Points.Clear()
-			titleAxes.CustomItems.Clear()
+			theLegend.CustomItems.Clear()
 			' 3D is reapplied from the menu item on each refresh, so a redraw never loses the
 			' saved style.
 			ChartComponents.ChartAreas(0).Area3DStyle.Enable3D = ToolBarAllComponentsChart3D.Checked
 			ChartComponents.Series(0).ChartType = theChartType
 			' The title shows the column total, formatted as currency for amount views.
-			titleAxes.Title = StringMgnt.StrBefore(DataGridComponents.Columns(colChart).HeaderText, " ") & " = " & If(currencyValue, FormatCurrency(StringMgnt.DecimalToString(theTotal, 2, True)), StringMgnt.DecimalToString(theTotal, 2, True))
-			titleAxes.TitleFont = New Font(titleAxes.Font.Name, 12)
-			titleAxes.Docking = Docking.Top
-			titleAxes.IsTextAutoFit = True
-			titleAxes.BorderWidth = 1
-			titleAxes.BorderDashStyle = ChartDashStyle.Solid
-			titleAxes.BorderColor = Color.Black
-			titleAxes.BackColor = Color.LightGray
-			titleAxes.IsDockedInsideChartArea = True
-			titleAxes.LegendItemOrder = LegendItemOrder.SameAsSeriesOrder
-			titleAxes.Font = New Font(titleAxes.Font.Name, 10)
+			theLegend.Title = StringMgnt.StrBefore(DataGridComponents.Columns(colChart).HeaderText, " ") & " = " & If(currencyValue, FormatCurrency(StringMgnt.DecimalToString(theTotal, 2, True)), StringMgnt.DecimalToString(theTotal, 2, True))
+			theLegend.TitleFont = New Font(theLegend.Font.Name, 12)
+			theLegend.Docking = Docking.Top
+			theLegend.IsTextAutoFit = True
+			theLegend.BorderWidth = 1
+			theLegend.BorderDashStyle = ChartDashStyle.Solid
+			theLegend.BorderColor = Color.Black
+			theLegend.BackColor = Color.LightGray
+			theLegend.IsDockedInsideChartArea = True
+			theLegend.LegendItemOrder = LegendItemOrder.SameAsSeriesOrder
+			theLegend.Font = New Font(theLegend.Font.Name, 10)
 
 			' The empty-grid exit comes after the chart is cleared and styled, so an empty grid
 			' leaves a titled legend with no slices. The string variant returns before clearing
@@ -182,7 +182,7 @@ Partial Public Class MainForm
 					' that column changes every label.
 					aLegend.Name = t.Cells(1).Value.ToString & " = " & StringMgnt.DecimalToString(thePercent, 2, True) & "%"
 					aLegend.Color = theData.Color
-					titleAxes.CustomItems.Add(aLegend)
+					theLegend.CustomItems.Add(aLegend)
 				Next
 			End If
 		Catch ex As Exception
