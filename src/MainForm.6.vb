@@ -50,9 +50,9 @@ Partial Public Class MainForm
 
             CheckBoxDatabaseAlertDate.Checked = True
             CheckBoxDatabaseAlertLowQuantity.Checked = True
-        Catch Conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- initializing database options values operation failed."
-            msg &= "|" & Conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
@@ -163,9 +163,9 @@ Partial Public Class MainForm
             Call SetPreferences("BackupFolder", DatabaseBackupFolderText.Text, "Backup")
 
             SaveDBoptionValues = isWritten
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- saving Option values operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Function
@@ -280,10 +280,10 @@ Partial Public Class MainForm
 
             ReadDBoptionValues = True
 
-        Catch conflict As Exception
+        Catch ex As Exception
 
             Dim msg As String = "StockPosition - setting option values operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
 
@@ -316,9 +316,9 @@ Partial Public Class MainForm
             TabDatabase.SelectedTab = TabDatabaseOptions
             DisplayOptions = True
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- display database options operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Function
@@ -339,9 +339,9 @@ Partial Public Class MainForm
 
             CheckBoxDatabaseAutoCloseSound.Enabled = CheckBoxDatabaseAutoClose.Checked
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting duration autoclose check operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -361,9 +361,9 @@ Partial Public Class MainForm
                 CheckBoxDatabaseAutoClose.Checked = False
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- updating duration autoclose value operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
@@ -381,9 +381,9 @@ Partial Public Class MainForm
                 My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Asterisk)
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- choosing autoclose sound operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -396,9 +396,9 @@ Partial Public Class MainForm
             ButtonOptionBackcolor.Enabled = CheckBoxDatabaseBackcolor.Checked
             BackcolorDatabaseView.Enabled = CheckBoxDatabaseBackcolor.Checked
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting backcolor selection operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -411,9 +411,9 @@ Partial Public Class MainForm
                 ButtonOkOption.Enabled = True
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- operation failed of setting background color of data tree."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
@@ -421,9 +421,9 @@ Partial Public Class MainForm
     Private Sub CheckBoxDatabasePlusMinor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxDatabasePlusMinor.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting data tree PlusMinus operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
@@ -431,9 +431,9 @@ Partial Public Class MainForm
     Private Sub RadioDatabaseFontSmall_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioDatabaseFontSmall.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting small font selection operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -442,9 +442,9 @@ Partial Public Class MainForm
     Private Sub RadioDatabaseFontMedium_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioDatabaseFontMedium.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting medium font selection operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -453,9 +453,9 @@ Partial Public Class MainForm
     Private Sub RadioDatabaseFontLarge_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioDatabaseFontLarge.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting large font selection operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
@@ -464,9 +464,9 @@ Partial Public Class MainForm
         Try
             ButtonOkOption.Enabled = True
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting display web page operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -485,9 +485,9 @@ Partial Public Class MainForm
             End If
             ButtonOkOption.Enabled = True
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- updating backup file configuration value operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -512,9 +512,9 @@ Partial Public Class MainForm
                 OptionNumberAutoBackup.Value = 3
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting backup number check operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -529,9 +529,9 @@ Partial Public Class MainForm
                 CheckBoxDatabaseAutoBackup.Checked = False
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- updating backup number value operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -550,9 +550,9 @@ Partial Public Class MainForm
             ButtonOkOption.Enabled = True
 
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- updating monthly auto backup value operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -576,9 +576,9 @@ Partial Public Class MainForm
 
             ButtonOkOption.Enabled = True
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- changing backup directory value operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -605,9 +605,9 @@ Partial Public Class MainForm
                 DatabaseBackupFolderText.Text = backupDir
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- selecting backup folder operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
@@ -615,9 +615,9 @@ Partial Public Class MainForm
     Private Sub CheckBoxDatabaseLessThanQuantity_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxDatabaseLessThanQuantity.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting negative value on rest operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -626,9 +626,9 @@ Partial Public Class MainForm
     Private Sub CheckBoxDatabaseAlertDate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxDatabaseAlertDate.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting display alert on date operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -637,9 +637,9 @@ Partial Public Class MainForm
     Private Sub CheckBoxDatabaseAlertLowQuantity_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxDatabaseAlertLowQuantity.CheckedChanged
         Try
             ButtonOkOption.Enabled = True
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- setting display alert on low quantity operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
 
         End Try
@@ -655,9 +655,9 @@ Partial Public Class MainForm
                 ReadDBoptionValues()
             End If
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- validating option operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
 
@@ -671,9 +671,9 @@ Partial Public Class MainForm
 
             TabDatabase.SelectedTab = TabDatabaseStatistics
 
-        Catch conflict As Exception
+        Catch ex As Exception
             Dim msg As String = "StockPosition- displaying database statistics operation failed."
-            msg &= "|" & conflict.Message
+            msg &= "|" & ex.Message
             AddError(msg, False, False, True, True, UpdateRecord)
         End Try
     End Sub
