@@ -114,9 +114,8 @@ Partial Public Class MainForm
 
 
             Dim ObjXmlMgnt As XmlDataMgnt.XmlMgnt
-            ' A Nothing preference object casts to Nothing and is skipped. A non-XmlMgnt object
-            ' makes CType throw, and that is logged by the Catch below.
-            ObjXmlMgnt = CType(theAppPrefs, XmlDataMgnt.XmlMgnt)
+            ' A Nothing preference object is skipped.
+            ObjXmlMgnt = theAppPrefs
 
             If ObjXmlMgnt IsNot Nothing Then
                 ObjXmlMgnt.backupBeforeSaving = CheckBoxDatabaseConfigurationBackup.Checked
@@ -148,7 +147,7 @@ Partial Public Class MainForm
             End If
 
 
-            ObjXmlMgnt = CType(theAppLogs, XmlDataMgnt.XmlMgnt)
+            ObjXmlMgnt = theAppLogs
 
             If ObjXmlMgnt IsNot Nothing Then
                 ObjXmlMgnt.backupFolderTarget = DatabaseBackupFolderText.Text
@@ -217,7 +216,7 @@ Partial Public Class MainForm
             ' A blank stored colour falls back to the white set just above. For example, ""
             ' becomes Color.White.ToArgb, which is "-1", and Color.FromArgb(-1) is opaque white.
             ' Otherwise the stored ARGB integer text is parsed back into the colour.
-            TreeViewData.BackColor = Color.FromArgb(CInt(If(Microsoft.VisualBasic.Len(MyDictionaryList(CheckBoxDatabaseBackcolor.Name).Trim) <= 0, BackcolorDatabaseView.BackColor.ToArgb.ToString, MyDictionaryList(CheckBoxDatabaseBackcolor.Name).ToString)))
+            TreeViewData.BackColor = Color.FromArgb(CInt(If(Microsoft.VisualBasic.Len(MyDictionaryList(CheckBoxDatabaseBackcolor.Name).Trim) <= 0, BackcolorDatabaseView.BackColor.ToArgb.ToString, MyDictionaryList(CheckBoxDatabaseBackcolor.Name))))
             BackcolorDatabaseView.BackColor = TreeViewData.BackColor
 
             CheckBoxDatabasePlusMinor.Checked = CBool(MyDictionaryList(CheckBoxDatabasePlusMinor.Name))
