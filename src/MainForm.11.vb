@@ -35,13 +35,13 @@ Partial Public Class MainForm
 
             TabDatabase.SelectedTab = TabDatabaseComponent
 
-            SplitContainerComponent.Panel1Collapsed = PreferencesMgnt.GetPreferences(SplitContainerComponent.Name.ToString & "Panel1Collapsed", SplitContainerComponent.Panel1Collapsed, "Splitter")
-            SplitContainerComponent.Panel2Collapsed = PreferencesMgnt.GetPreferences(SplitContainerComponent.Name.ToString & "Panel2Collapsed", SplitContainerComponent.Panel2Collapsed, "Splitter")
+            SplitContainerComponent.Panel1Collapsed = PreferencesMgnt.GetPreferences(SplitContainerComponent.Name & "Panel1Collapsed", SplitContainerComponent.Panel1Collapsed, "Splitter")
+            SplitContainerComponent.Panel2Collapsed = PreferencesMgnt.GetPreferences(SplitContainerComponent.Name & "Panel2Collapsed", SplitContainerComponent.Panel2Collapsed, "Splitter")
 
-            PanelComponentIn.Visible = PreferencesMgnt.GetPreferences(PanelComponentIn.Name.ToString(), PanelComponentIn.Visible, "Splitter")
-            PanelComponentOut.Visible = PreferencesMgnt.GetPreferences(PanelComponentOut.Name.ToString(), PanelComponentOut.Visible, "Splitter")
+            PanelComponentIn.Visible = PreferencesMgnt.GetPreferences(PanelComponentIn.Name, PanelComponentIn.Visible, "Splitter")
+            PanelComponentOut.Visible = PreferencesMgnt.GetPreferences(PanelComponentOut.Name, PanelComponentOut.Visible, "Splitter")
 
-            Dim theOrientation As Integer = PreferencesMgnt.GetPreferences(SplitContainerComponent.Name.ToString, CInt(SplitContainerComponent.Orientation), "Splitter")
+            Dim theOrientation As Integer = PreferencesMgnt.GetPreferences(SplitContainerComponent.Name, CInt(SplitContainerComponent.Orientation), "Splitter")
 
             Select Case theOrientation
                 Case Orientation.Horizontal
@@ -465,8 +465,8 @@ Partial Public Class MainForm
             PreferencesMgnt.LoadFormSizePrefs(Me)
 
             ' Load splitter settings
-            SplitMainForm.SplitterDistance = PreferencesMgnt.GetPreferences(SplitMainForm.Name.ToString, SplitMainForm.SplitterDistance, "Splitter")
-            SplitDataTree.SplitterDistance = PreferencesMgnt.GetPreferences(SplitDataTree.Name.ToString, SplitDataTree.SplitterDistance, "Splitter")
+            SplitMainForm.SplitterDistance = PreferencesMgnt.GetPreferences(SplitMainForm.Name, SplitMainForm.SplitterDistance, "Splitter")
+            SplitDataTree.SplitterDistance = PreferencesMgnt.GetPreferences(SplitDataTree.Name, SplitDataTree.SplitterDistance, "Splitter")
 
             ' Get preferences for recent files
             PreferencesMgnt.LoadRecentFiles(Me, "FileMenuRecentFile", "FileMenuSepRecentFile")
@@ -601,14 +601,14 @@ Partial Public Class MainForm
 
             ' The import folder is read from and saved under the Export CSV menu item's key, so
             ' import and export share the last folder.
-            importDir = DialogMgnt.DialogFolderSelect(LanguageMgnt.GetFormMessage(TheFormName, 34), Environment.SpecialFolder.Desktop, PreferencesMgnt.GetPreferences(FileMenuItemExportCSV.Name.ToString, DefaultMainDir, "Global"), True, LogActivity)
+            importDir = DialogMgnt.DialogFolderSelect(LanguageMgnt.GetFormMessage(TheFormName, 34), Environment.SpecialFolder.Desktop, PreferencesMgnt.GetPreferences(FileMenuItemExportCSV.Name, DefaultMainDir, "Global"), True, LogActivity)
             BusyMgnt.Busy(LabelStatusInfo, FileMenuItemImport.Text & " " & FileMenuItemImportSTP.Text & " " & importDir)
 
             ' Import data base
             If SQLiteData.SQLiteImportCSV(DefaultDatabase, DefaultPassword, importDir, ";", {TableOptions, TableProperties, "OptionsProducts", "OptionsComponents"}, {ColID, ComponentID, ProductID}, {"productid]|[Products", "componentid]|[Components"}) Then
 
                 ' Save import directory
-                PreferencesMgnt.SetPreferences(FileMenuItemExportCSV.Name.ToString, importDir, "Global")
+                PreferencesMgnt.SetPreferences(FileMenuItemExportCSV.Name, importDir, "Global")
 
                 ' Reload tree
                 Dim theCurrentNode As TreeNode = TreeMgnt.SearchNodeChildImage(cIcoComponentFolder, TreeViewData.Nodes.Item(0))

@@ -110,7 +110,7 @@ Partial Public Class MainForm
                 SplashScreenBusy("Preferences...")
                 ' Preference keys are the control names, so renaming a menu item in the designer
                 ' loses its stored value.
-                ButtonStatusMyDocuments.Checked = GetPreferences(ButtonStatusMyDocuments.Name.ToString, ButtonStatusMyDocuments.Checked, "Global")
+                ButtonStatusMyDocuments.Checked = GetPreferences(ButtonStatusMyDocuments.Name, ButtonStatusMyDocuments.Checked, "Global")
 
                 ' Main default directory
                 Dim theMainDir As String = GetPreferences("DefaultMainDirectory", DefaultMainDir, "Global")
@@ -126,23 +126,23 @@ Partial Public Class MainForm
                 End If
 
                 errLoc = 33
-                ButtonStatusClearClipboard.Checked = GetPreferences(ButtonStatusClearClipboard.Name.ToString, ButtonStatusClearClipboard.Checked, "Global")
-                ButtonStatusTraceActivate.Checked = GetPreferences(ButtonStatusTraceActivate.Name.ToString, ButtonStatusTraceActivate.Checked, "Global")
+                ButtonStatusClearClipboard.Checked = GetPreferences(ButtonStatusClearClipboard.Name, ButtonStatusClearClipboard.Checked, "Global")
+                ButtonStatusTraceActivate.Checked = GetPreferences(ButtonStatusTraceActivate.Name, ButtonStatusTraceActivate.Checked, "Global")
                 LogActivity = ButtonStatusTraceActivate.Checked
 
                 errLoc = 34
-                ButtonStatusBrowser.Checked = GetPreferences(ButtonStatusBrowser.Name.ToString, ButtonStatusBrowser.Checked, "Global")
+                ButtonStatusBrowser.Checked = GetPreferences(ButtonStatusBrowser.Name, ButtonStatusBrowser.Checked, "Global")
                 ' Tag holds the stored browser only when the browser option is unchecked.
                 If Not ButtonStatusBrowser.Checked Then ButtonStatusBrowser.Tag = GetPreferences("DefaultBrowser", CType(Nothing, String), "Global")
-                ButtonStatusLoadWeb.Checked = GetPreferences(ButtonStatusLoadWeb.Name.ToString, ButtonStatusLoadWeb.Checked, "Global")
-                ButtonStatusCheckRelease.Checked = GetPreferences(ButtonStatusCheckRelease.Name.ToString, ButtonStatusCheckRelease.Checked, "Global")
+                ButtonStatusLoadWeb.Checked = GetPreferences(ButtonStatusLoadWeb.Name, ButtonStatusLoadWeb.Checked, "Global")
+                ButtonStatusCheckRelease.Checked = GetPreferences(ButtonStatusCheckRelease.Name, ButtonStatusCheckRelease.Checked, "Global")
                 ' This item is stored under the key "Splitter", not under its own name, in the
                 ' Global section.
                 ButtonStatusSeparator.Checked = GetPreferences("Splitter", ButtonStatusSeparator.Checked, "Global")
 
                 errLoc = 35
-                DisplayMenuItemMainIcon.Checked = GetPreferences(DisplayMenuItemMainIcon.Name.ToString, DisplayMenuItemMainIcon.Checked, "Global")
-                DisplayMenuItemStockIcon.Checked = GetPreferences(DisplayMenuItemStockIcon.Name.ToString, DisplayMenuItemStockIcon.Checked, "Global")
+                DisplayMenuItemMainIcon.Checked = GetPreferences(DisplayMenuItemMainIcon.Name, DisplayMenuItemMainIcon.Checked, "Global")
+                DisplayMenuItemStockIcon.Checked = GetPreferences(DisplayMenuItemStockIcon.Name, DisplayMenuItemStockIcon.Checked, "Global")
             End If
 
             errLoc = 40
@@ -318,58 +318,58 @@ Partial Public Class MainForm
 
 
             errLoc = 150
-            ToolBarAllComponentsChart3D.Checked = GetPreferences(ToolBarAllComponentsChart3D.Name.ToString, ToolBarAllComponentsChart3D.Checked, ChartPrefs)
+            ToolBarAllComponentsChart3D.Checked = GetPreferences(ToolBarAllComponentsChart3D.Name, ToolBarAllComponentsChart3D.Checked, ChartPrefs)
 
             errLoc = 160
-            ToolBarComponentChartChoice3D.Checked = GetPreferences(ToolBarComponentChartChoice3D.Name.ToString, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
-            ToolBarComponentChartChoiceLine.Checked = GetPreferences(ToolBarComponentChartChoiceLine.Name.ToString, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
-            ToolBarComponentChartChoiceDateChanged.Checked = GetPreferences(ToolBarComponentChartChoiceDateChanged.Name.ToString, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
-            ToolBarComponentChartChoiceDateMonth.Checked = GetPreferences(ToolBarComponentChartChoiceDateMonth.Name.ToString, ToolBarComponentChartChoiceDateMonth.Checked, ChartPrefs)
+            ToolBarComponentChartChoice3D.Checked = GetPreferences(ToolBarComponentChartChoice3D.Name, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
+            ToolBarComponentChartChoiceLine.Checked = GetPreferences(ToolBarComponentChartChoiceLine.Name, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
+            ToolBarComponentChartChoiceDateChanged.Checked = GetPreferences(ToolBarComponentChartChoiceDateChanged.Name, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
+            ToolBarComponentChartChoiceDateMonth.Checked = GetPreferences(ToolBarComponentChartChoiceDateMonth.Name, ToolBarComponentChartChoiceDateMonth.Checked, ChartPrefs)
             ' DateInOut is always the opposite of DateChanged, so only DateChanged is stored.
             ToolBarComponentChartChoiceDateInOut.Checked = Not ToolBarComponentChartChoiceDateChanged.Checked
 
             errLoc = 170
             ' A stored value matching none of the three item names leaves the designer check
             ' states unchanged.
-            Dim defaultValue As String = GetPreferences(ColInputOptions, ToolBarComponentChartChoiceInQuantity.Name.ToString, ChartPrefs)
-            If defaultValue = ToolBarComponentChartChoiceInQuantity.Name.ToString Then
+            Dim defaultValue As String = GetPreferences(ColInputOptions, ToolBarComponentChartChoiceInQuantity.Name, ChartPrefs)
+            If defaultValue = ToolBarComponentChartChoiceInQuantity.Name Then
                 ToolBarComponentChartChoiceInQuantity.Checked = True
                 ToolBarComponentChartChoiceInCost.Checked = False
                 ToolBarComponentChartChoiceInAverage.Checked = False
-            ElseIf defaultValue = ToolBarComponentChartChoiceInCost.Name.ToString Then
+            ElseIf defaultValue = ToolBarComponentChartChoiceInCost.Name Then
                 ToolBarComponentChartChoiceInQuantity.Checked = False
                 ToolBarComponentChartChoiceInCost.Checked = True
                 ToolBarComponentChartChoiceInAverage.Checked = False
-            ElseIf defaultValue = ToolBarComponentChartChoiceInAverage.Name.ToString Then
+            ElseIf defaultValue = ToolBarComponentChartChoiceInAverage.Name Then
                 ToolBarComponentChartChoiceInQuantity.Checked = False
                 ToolBarComponentChartChoiceInCost.Checked = False
                 ToolBarComponentChartChoiceInAverage.Checked = True
             End If
 
             errLoc = 180
-            ToolBarComponentChartChoiceInDisplay.Checked = GetPreferences(ToolBarComponentChartChoiceInDisplay.Name.ToString, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
+            ToolBarComponentChartChoiceInDisplay.Checked = GetPreferences(ToolBarComponentChartChoiceInDisplay.Name, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
 
             errLoc = 190
-            defaultValue = GetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutQuantity.Name.ToString, ChartPrefs)
-            If defaultValue = ToolBarComponentChartChoiceOutQuantity.Name.ToString Then
+            defaultValue = GetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutQuantity.Name, ChartPrefs)
+            If defaultValue = ToolBarComponentChartChoiceOutQuantity.Name Then
                 ToolBarComponentChartChoiceOutQuantity.Checked = True
                 ToolBarComponentChartChoiceOutCost.Checked = False
                 ToolBarComponentChartChoiceOutAverage.Checked = False
-            ElseIf defaultValue = ToolBarComponentChartChoiceOutCost.Name.ToString Then
+            ElseIf defaultValue = ToolBarComponentChartChoiceOutCost.Name Then
                 ToolBarComponentChartChoiceOutQuantity.Checked = False
                 ToolBarComponentChartChoiceOutCost.Checked = True
                 ToolBarComponentChartChoiceOutAverage.Checked = False
-            ElseIf defaultValue = ToolBarComponentChartChoiceOutAverage.Name.ToString Then
+            ElseIf defaultValue = ToolBarComponentChartChoiceOutAverage.Name Then
                 ToolBarComponentChartChoiceOutQuantity.Checked = False
                 ToolBarComponentChartChoiceOutCost.Checked = False
                 ToolBarComponentChartChoiceOutAverage.Checked = True
             End If
 
             errLoc = 200
-            ToolBarComponentChartChoiceOutDisplay.Checked = GetPreferences(ToolBarComponentChartChoiceOutDisplay.Name.ToString, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
+            ToolBarComponentChartChoiceOutDisplay.Checked = GetPreferences(ToolBarComponentChartChoiceOutDisplay.Name, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
 
             errLoc = 210
-            ButtonStatusOpenLastFile.Checked = GetPreferences(ButtonStatusOpenLastFile.Name.ToString, ButtonStatusOpenLastFile.Checked, "Global")
+            ButtonStatusOpenLastFile.Checked = GetPreferences(ButtonStatusOpenLastFile.Name, ButtonStatusOpenLastFile.Checked, "Global")
             errLoc = 220
             If ButtonStatusOpenLastFile.Checked Then
                 errLoc = 221
@@ -460,11 +460,11 @@ Partial Public Class MainForm
                     Exit Function
                 End If
             End If
-            SetPreferences(SplitContainerComponents.Name.ToString, SplitContainerComponents.SplitterDistance, "Splitter")
+            SetPreferences(SplitContainerComponents.Name, SplitContainerComponents.SplitterDistance, "Splitter")
             ' Orientation is part of the key, so each orientation keeps its own splitter distance.
-            SetPreferences(SplitContainerComponent.Name.ToString & SplitContainerComponent.Orientation.ToString, SplitContainerComponent.SplitterDistance, "Splitter")
-            SetPreferences(SplitDataTree.Name.ToString, SplitDataTree.SplitterDistance, "Splitter")
-            SetPreferences(SplitMainForm.Name.ToString, SplitMainForm.SplitterDistance, "Splitter")
+            SetPreferences(SplitContainerComponent.Name & SplitContainerComponent.Orientation.ToString, SplitContainerComponent.SplitterDistance, "Splitter")
+            SetPreferences(SplitDataTree.Name, SplitDataTree.SplitterDistance, "Splitter")
+            SetPreferences(SplitMainForm.Name, SplitMainForm.SplitterDistance, "Splitter")
 
             ' Form size and splitter positions are saved before Dispose, while the controls still
             ' hold their values.

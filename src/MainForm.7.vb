@@ -559,10 +559,10 @@ Partial Public Class MainForm
             TabDatabase.SelectedTab = TabDatabaseComponentsList
 
             ' Splitbutton opening
-            SplitContainerComponents.Panel2Collapsed = PreferencesMgnt.GetPreferences(SplitContainerComponents.Name.ToString & "Panel2Collapsed", SplitContainerComponents.Panel2Collapsed, "Splitter")
+            SplitContainerComponents.Panel2Collapsed = PreferencesMgnt.GetPreferences(SplitContainerComponents.Name & "Panel2Collapsed", SplitContainerComponents.Panel2Collapsed, "Splitter")
             ' Collapsed state and splitter distance come from saved preferences under "Splitter",
             ' with the current values as defaults.
-            SplitContainerComponents.SplitterDistance = PreferencesMgnt.GetPreferences(SplitContainerComponents.Name.ToString, SplitContainerComponents.SplitterDistance, "Splitter")
+            SplitContainerComponents.SplitterDistance = PreferencesMgnt.GetPreferences(SplitContainerComponents.Name, SplitContainerComponents.SplitterDistance, "Splitter")
 
             ' Currency headers follow the current culture's symbol, as does FormatCurrency for the
             ' amount total below.

@@ -209,8 +209,8 @@ Partial Public Class MainForm
             ' Both panel states are saved even though only Panel2 is toggled, so a restore can
             ' read either key. Keys are the container name plus "Panel1Collapsed" or
             ' "Panel2Collapsed" under "Splitter".
-            PreferencesMgnt.SetPreferences(SplitContainerComponents.Name.ToString & "Panel1Collapsed", SplitContainerComponents.Panel1Collapsed, "Splitter")
-            PreferencesMgnt.SetPreferences(SplitContainerComponents.Name.ToString & "Panel2Collapsed", SplitContainerComponents.Panel2Collapsed, "Splitter")
+            PreferencesMgnt.SetPreferences(SplitContainerComponents.Name & "Panel1Collapsed", SplitContainerComponents.Panel1Collapsed, "Splitter")
+            PreferencesMgnt.SetPreferences(SplitContainerComponents.Name & "Panel2Collapsed", SplitContainerComponents.Panel2Collapsed, "Splitter")
 
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- hiding the Graph of all Components operation failed.|" _

@@ -248,7 +248,7 @@ Partial Public Class MainForm
 			ChartComponents.ChartAreas(0).Area3DStyle.Enable3D = ToolBarAllComponentsChart3D.Checked
 			' The key is the menu item's Name under the "Chart" section, so renaming the control
 			' drops the saved value.
-			PreferencesMgnt.SetPreferences(ToolBarAllComponentsChart3D.Name.ToString, ToolBarAllComponentsChart3D.Checked, ChartPrefs)
+			PreferencesMgnt.SetPreferences(ToolBarAllComponentsChart3D.Name, ToolBarAllComponentsChart3D.Checked, ChartPrefs)
 		Catch ex As Exception
 			ErrorListMgnt.AddError("StockPosition- setting components chart style operation failed.|" & ex.Message)
 		End Try
@@ -524,8 +524,8 @@ Partial Public Class MainForm
 			' flags are saved to keep them consistent on restore.
 			SplitContainerComponents.Panel1Collapsed = Not SplitContainerComponents.Panel1Collapsed
 			' Keys are the container Name plus a fixed suffix, under the "Splitter" section.
-			PreferencesMgnt.SetPreferences(SplitContainerComponents.Name.ToString & "Panel1Collapsed", SplitContainerComponents.Panel1Collapsed, "Splitter")
-			PreferencesMgnt.SetPreferences(SplitContainerComponents.Name.ToString & "Panel2Collapsed", SplitContainerComponents.Panel2Collapsed, "Splitter")
+			PreferencesMgnt.SetPreferences(SplitContainerComponents.Name & "Panel1Collapsed", SplitContainerComponents.Panel1Collapsed, "Splitter")
+			PreferencesMgnt.SetPreferences(SplitContainerComponents.Name & "Panel2Collapsed", SplitContainerComponents.Panel2Collapsed, "Splitter")
 		Catch ex As Exception
 			ErrorListMgnt.AddError("StockPosition- hiding the Table of all Components operation failed.|" & ex.Message)
 		End Try
