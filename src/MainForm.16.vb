@@ -121,7 +121,7 @@ Partial Public Class MainForm
             ' Collapsing one panel of a SplitContainer expands the other if it was collapsed. Only
             ' this panel's flag is saved.
             SplitContainerComponent.Panel1Collapsed = Not SplitContainerComponent.Panel1Collapsed
-            PreferencesMgnt.SetPreferences(SplitContainerComponent.Name.ToString & "Panel1Collapsed", SplitContainerComponent.Panel1Collapsed, "Splitter")
+            PreferencesMgnt.SetPreferences(SplitContainerComponent.Name & "Panel1Collapsed", SplitContainerComponent.Panel1Collapsed, "Splitter")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- hiding Entry Table components operation failed.|" & ex.Message, False, False, True, True, TypeOfLog.Exclamation)
         End Try
@@ -130,7 +130,7 @@ Partial Public Class MainForm
     Private Sub ToolBarComponentSplitRight_Click(sender As Object, e As EventArgs) Handles ToolBarComponentSplitRight.Click
         Try
             SplitContainerComponent.Panel2Collapsed = Not SplitContainerComponent.Panel2Collapsed
-            PreferencesMgnt.SetPreferences(SplitContainerComponent.Name.ToString & "Panel2Collapsed", SplitContainerComponent.Panel2Collapsed, "Splitter")
+            PreferencesMgnt.SetPreferences(SplitContainerComponent.Name & "Panel2Collapsed", SplitContainerComponent.Panel2Collapsed, "Splitter")
 
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- hiding Output Table components operation failed.|" & ex.Message, False, False, True, True, TypeOfLog.Exclamation)
@@ -143,8 +143,8 @@ Partial Public Class MainForm
             ' Each is saved under its own control name.
             PanelComponentIn.Visible = Not PanelComponentIn.Visible
             PanelComponentOut.Visible = Not PanelComponentOut.Visible
-            PreferencesMgnt.SetPreferences(PanelComponentIn.Name.ToString, PanelComponentIn.Visible, "Splitter")
-            PreferencesMgnt.SetPreferences(PanelComponentOut.Name.ToString, PanelComponentOut.Visible, "Splitter")
+            PreferencesMgnt.SetPreferences(PanelComponentIn.Name, PanelComponentIn.Visible, "Splitter")
+            PreferencesMgnt.SetPreferences(PanelComponentOut.Name, PanelComponentOut.Visible, "Splitter")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- hiding or not footer table components operation failed.|" & ex.Message, False, False, True, True, TypeOfLog.Exclamation)
         End Try
@@ -160,7 +160,7 @@ Partial Public Class MainForm
             End Select
             ' The orientation is stored as the enum's integer value, under the container name
             ' alone.
-            PreferencesMgnt.SetPreferences(SplitContainerComponent.Name.ToString, CInt(SplitContainerComponent.Orientation), "Splitter")
+            PreferencesMgnt.SetPreferences(SplitContainerComponent.Name, CInt(SplitContainerComponent.Orientation), "Splitter")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- inverting table Components operation failed.|" & ex.Message, False, False, True, True, TypeOfLog.Exclamation)
         End Try

@@ -334,16 +334,16 @@ Partial Public Class MainForm
             ToolBarComponentChartChoiceOutCost.Checked = False
             ToolBarComponentChartChoiceOutAverage.Checked = False
             ToolBarComponentChartChoiceOutDisplay.Checked = True
-            SetPreferences(ToolBarComponentChartChoice3D.Name.ToString, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
-            SetPreferences(ToolBarComponentChartChoiceLine.Name.ToString, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
-            SetPreferences(ToolBarComponentChartChoiceDateChanged.Name.ToString, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoice3D.Name, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceLine.Name, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceDateChanged.Name, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
             ' The In choice is saved under one key as the Name of the checked item, not as one
             ' flag per item.
-            SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInQuantity.Name.ToString, ChartPrefs)
-            SetPreferences(ToolBarComponentChartChoiceInDisplay.Name.ToString, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
+            SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInQuantity.Name, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceInDisplay.Name, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
             ' The Out choice is saved the same way under its own key.
-            SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutQuantity.Name.ToString, ChartPrefs)
-            SetPreferences(ToolBarComponentChartChoiceOutDisplay.Name.ToString, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
+            SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutQuantity.Name, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceOutDisplay.Name, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting In-Out default graph operation failed." & "|" & ex.Message)
@@ -354,7 +354,7 @@ Partial Public Class MainForm
         Try
             ' The new state is saved before the chart is redrawn.
             ToolBarComponentChartChoice3D.Checked = Not ToolBarComponentChartChoice3D.Checked
-            SetPreferences(ToolBarComponentChartChoice3D.Name.ToString, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoice3D.Name, ToolBarComponentChartChoice3D.Checked, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting In-Out 3D graph operation failed." & "|" & ex.Message)
@@ -366,7 +366,7 @@ Partial Public Class MainForm
             ' This toggles between line and column charts, and the new state is saved before the
             ' redraw.
             ToolBarComponentChartChoiceLine.Checked = Not ToolBarComponentChartChoiceLine.Checked
-            SetPreferences(ToolBarComponentChartChoiceLine.Name.ToString, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceLine.Name, ToolBarComponentChartChoiceLine.Checked, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting In-Out Line or Column graph operation failed." & "|" & ex.Message)
@@ -378,7 +378,7 @@ Partial Public Class MainForm
             ToolBarComponentChartChoiceDateInOut.Checked = Not ToolBarComponentChartChoiceDateInOut.Checked
             ' The two date bases are exclusive, and only the DateChanged state is saved.
             ToolBarComponentChartChoiceDateChanged.Checked = Not ToolBarComponentChartChoiceDateInOut.Checked
-            SetPreferences(ToolBarComponentChartChoiceDateChanged.Name.ToString, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceDateChanged.Name, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting In-Out Date graph operation failed." & "|" & ex.Message)
@@ -391,7 +391,7 @@ Partial Public Class MainForm
             ' The same exclusive pair is handled from the other side, again saving only
             ' DateChanged.
             ToolBarComponentChartChoiceDateInOut.Checked = Not ToolBarComponentChartChoiceDateChanged.Checked
-            SetPreferences(ToolBarComponentChartChoiceDateChanged.Name.ToString, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceDateChanged.Name, ToolBarComponentChartChoiceDateChanged.Checked, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting Changed Date graph operation failed." & "|" & ex.Message)
@@ -402,7 +402,7 @@ Partial Public Class MainForm
         Try
             ' The month option is independent of the two date bases.
             ToolBarComponentChartChoiceDateMonth.Checked = Not ToolBarComponentChartChoiceDateMonth.Checked
-            SetPreferences(ToolBarComponentChartChoiceDateMonth.Name.ToString, ToolBarComponentChartChoiceDateMonth.Checked, ChartPrefs)
+            SetPreferences(ToolBarComponentChartChoiceDateMonth.Name, ToolBarComponentChartChoiceDateMonth.Checked, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting Date graph by month operation failed." & "|" & ex.Message)
@@ -416,7 +416,7 @@ Partial Public Class MainForm
             ToolBarComponentChartChoiceInQuantity.Checked = True
             ToolBarComponentChartChoiceInCost.Checked = False
             ToolBarComponentChartChoiceInAverage.Checked = False
-            SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInQuantity.Name.ToString, ChartPrefs)
+            SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInQuantity.Name, ChartPrefs)
             DisplayStatisticComponent()
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting Input Quantity graph operation failed." & "|" & ex.Message)

@@ -60,7 +60,7 @@ Partial Class MainForm
             ToolBarComponentChartChoiceInCost.Checked = True
             ToolBarComponentChartChoiceInAverage.Checked = False
 
-            PreferencesMgnt.SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInCost.Name.ToString, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInCost.Name, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -74,7 +74,7 @@ Partial Class MainForm
             ToolBarComponentChartChoiceInCost.Checked = False
             ToolBarComponentChartChoiceInAverage.Checked = True
 
-            PreferencesMgnt.SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInAverage.Name.ToString, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ColInputOptions, ToolBarComponentChartChoiceInAverage.Name, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -92,10 +92,10 @@ Partial Class MainForm
             ToolBarComponentChartChoiceInDisplay.Checked = Not ToolBarComponentChartChoiceInDisplay.Checked
             If Not ToolBarComponentChartChoiceInDisplay.Checked And Not ToolBarComponentChartChoiceOutDisplay.Checked Then
                 ToolBarComponentChartChoiceOutDisplay.Checked = True
-                PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceOutDisplay.Name.ToString, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
+                PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceOutDisplay.Name, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
             End If
 
-            PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceInDisplay.Name.ToString, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceInDisplay.Name, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -113,7 +113,7 @@ Partial Class MainForm
             ToolBarComponentChartChoiceOutCost.Checked = False
             ToolBarComponentChartChoiceOutAverage.Checked = False
 
-            PreferencesMgnt.SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutQuantity.Name.ToString, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutQuantity.Name, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -127,7 +127,7 @@ Partial Class MainForm
             ToolBarComponentChartChoiceOutCost.Checked = True
             ToolBarComponentChartChoiceOutAverage.Checked = False
 
-            PreferencesMgnt.SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutCost.Name.ToString, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutCost.Name, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -141,7 +141,7 @@ Partial Class MainForm
             ToolBarComponentChartChoiceOutCost.Checked = False
             ToolBarComponentChartChoiceOutAverage.Checked = True
 
-            PreferencesMgnt.SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutAverage.Name.ToString, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ColOutputOptions, ToolBarComponentChartChoiceOutAverage.Name, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -158,10 +158,10 @@ Partial Class MainForm
             ToolBarComponentChartChoiceOutDisplay.Checked = Not ToolBarComponentChartChoiceOutDisplay.Checked
             If Not ToolBarComponentChartChoiceInDisplay.Checked And Not ToolBarComponentChartChoiceOutDisplay.Checked Then
                 ToolBarComponentChartChoiceInDisplay.Checked = True
-                PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceInDisplay.Name.ToString, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
+                PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceInDisplay.Name, ToolBarComponentChartChoiceInDisplay.Checked, ChartPrefs)
             End If
 
-            PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceOutDisplay.Name.ToString, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
+            PreferencesMgnt.SetPreferences(ToolBarComponentChartChoiceOutDisplay.Name, ToolBarComponentChartChoiceOutDisplay.Checked, ChartPrefs)
 
             DisplayStatisticComponent()
         Catch ex As Exception
@@ -312,7 +312,7 @@ Partial Class MainForm
     Private Sub ButtonStatusClearClipboard_Click(sender As Object, e As EventArgs) Handles ButtonStatusClearClipboard.Click
         Try
             ButtonStatusClearClipboard.Checked = Not ButtonStatusClearClipboard.Checked
-            PreferencesMgnt.SetPreferences(ButtonStatusClearClipboard.Name.ToString, ButtonStatusClearClipboard.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusClearClipboard.Name, ButtonStatusClearClipboard.Checked, "Global")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting clear clipboard operation failed.|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)
         End Try
@@ -327,7 +327,7 @@ Partial Class MainForm
             LogEventManagement.StartOrStopLog(Not LogActivity)
             ' The preference is saved last, so if starting or stopping the log throws, the menu
             ' shows the new state but the stored value keeps the old one.
-            PreferencesMgnt.SetPreferences(ButtonStatusTraceActivate.Name.ToString, ButtonStatusTraceActivate.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusTraceActivate.Name, ButtonStatusTraceActivate.Checked, "Global")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting trace activity operation failed.|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)
         End Try
@@ -344,7 +344,7 @@ Partial Class MainForm
     Private Sub ButtonStatusOpenLastFile_Click(sender As Object, e As EventArgs) Handles ButtonStatusOpenLastFile.Click
         Try
             ButtonStatusOpenLastFile.Checked = Not ButtonStatusOpenLastFile.Checked
-            PreferencesMgnt.SetPreferences(ButtonStatusOpenLastFile.Name.ToString, ButtonStatusOpenLastFile.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusOpenLastFile.Name, ButtonStatusOpenLastFile.Checked, "Global")
             ' LastDatabase is rewritten on both check and uncheck. It holds the open database, or
             ' otherwise the recent-file entry for the first menu caption with its first three
             ' characters removed. A caption shorter than three characters makes Substring throw,
@@ -381,7 +381,7 @@ Partial Class MainForm
             ' checked state, the saved folder and the label all stay unchanged.
             LogEventManagement.ChangeLogDirectory(DefaultMainDir & "Log", False, Nothing, Nothing)
             ButtonStatusMyDocuments.Checked = Not ButtonStatusMyDocuments.Checked
-            PreferencesMgnt.SetPreferences(ButtonStatusMyDocuments.Name.ToString, ButtonStatusMyDocuments.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusMyDocuments.Name, ButtonStatusMyDocuments.Checked, "Global")
             PreferencesMgnt.SetPreferences("DefaultMainDirectory", DefaultMainDir, "Global")
             LabelStatusDir.Text = DefaultMainDir
         Catch ex As Exception
@@ -411,7 +411,7 @@ Partial Class MainForm
             ' When the item ends checked, Tag becomes empty, so DefaultBrowser is saved as an
             ' empty string.
             ButtonStatusBrowser.Tag = ThePathCase
-            PreferencesMgnt.SetPreferences(ButtonStatusBrowser.Name.ToString, ButtonStatusBrowser.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusBrowser.Name, ButtonStatusBrowser.Checked, "Global")
             PreferencesMgnt.SetPreferences("DefaultBrowser", ButtonStatusBrowser.Tag.ToString, "Global")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting default browser operation failed: " & CStr(ButtonStatusBrowser.Checked) & "|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)
@@ -424,7 +424,7 @@ Partial Class MainForm
             If LibraryGlobal.LicenceKeyManagement.AdvertizingView Then Return
 
             ButtonStatusLoadWeb.Checked = Not ButtonStatusLoadWeb.Checked
-            PreferencesMgnt.SetPreferences(ButtonStatusLoadWeb.Name.ToString, ButtonStatusLoadWeb.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusLoadWeb.Name, ButtonStatusLoadWeb.Checked, "Global")
         Catch ex As Exception
             ErrorListMgnt.AddError("StockPosition- setting load web page on startup operation failed.|" & ex.Message, False, False, True, True, LogEventManagement.TypeOfLog.Error)
         End Try
@@ -433,7 +433,7 @@ Partial Class MainForm
     Private Sub ButtonStatusCheckRelease_Click(sender As Object, e As EventArgs) Handles ButtonStatusCheckRelease.Click
         Try
             ButtonStatusCheckRelease.Checked = Not ButtonStatusCheckRelease.Checked
-            PreferencesMgnt.SetPreferences(ButtonStatusCheckRelease.Name.ToString, ButtonStatusCheckRelease.Checked, "Global")
+            PreferencesMgnt.SetPreferences(ButtonStatusCheckRelease.Name, ButtonStatusCheckRelease.Checked, "Global")
             ' The check date is stamped whether automatic checks are being turned on or off. In a
             ' .NET format string "/" is the culture's date separator, so the stored text follows
             ' the regional settings.

@@ -309,11 +309,11 @@ Partial Public Class MainForm
 
             theTargetDirectory = DialogFolderSelect(GetFormMessage(TheFormName, 34),
                                                     Environment.SpecialFolder.Desktop,
-                                                    GetPreferences(FileMenuItemExportCSV.Name.ToString(), DefaultMainDir),
+                                                    GetPreferences(FileMenuItemExportCSV.Name, DefaultMainDir),
                                                     True, LogActivity)
             Busy(LabelStatusInfo, FileMenuItemExport.Text & " " & FileMenuItemExportCSV.Text & " " & theTargetDirectory)
             If SQLiteData.SQLiteExportCSV(DefaultDatabase, DefaultPassword, theTargetDirectory) Then
-                SetPreferences(FileMenuItemExportCSV.Name.ToString(), theTargetDirectory)
+                SetPreferences(FileMenuItemExportCSV.Name, theTargetDirectory)
                 System.Diagnostics.Process.Start(theTargetDirectory)
             End If
 
@@ -341,7 +341,7 @@ Partial Public Class MainForm
 
             theTargetDirectory = DialogFolderSelect(GetFormMessage(TheFormName, 34),
                                                     Environment.SpecialFolder.Desktop,
-                                                    GetPreferences(FileMenuItemExportXML.Name.ToString(), DefaultMainDir),
+                                                    GetPreferences(FileMenuItemExportXML.Name, DefaultMainDir),
                                                     True, LogActivity)
             OpenFolderAfterBackup = False
             Select Case DialogYesNo(GetFormMessage(TheFormName, 49), Nothing, MsgBoxStyle.YesNoCancel)
@@ -351,7 +351,7 @@ Partial Public Class MainForm
 
             Busy(LabelStatusInfo, FileMenuItemExport.Text & " " & FileMenuItemExportXML.Text & " " & theTargetDirectory)
             If SQLiteData.SQLiteExportXML(DefaultDatabase, DefaultPassword, theTargetDirectory, Nothing, OpenFolderAfterBackup) Then
-                SetPreferences(FileMenuItemExportXML.Name.ToString(), theTargetDirectory)
+                SetPreferences(FileMenuItemExportXML.Name, theTargetDirectory)
                 System.Diagnostics.Process.Start(theTargetDirectory)
             End If
 
@@ -472,7 +472,7 @@ Partial Public Class MainForm
     Private Sub DisplayMenuItemMainIcon_Click(sender As Object, e As EventArgs) Handles DisplayMenuItemMainIcon.Click
         Try
             DisplayMenuItemMainIcon.Checked = Not DisplayMenuItemMainIcon.Checked
-            SetPreferences(DisplayMenuItemMainIcon.Name.ToString(), DisplayMenuItemMainIcon.Checked)
+            SetPreferences(DisplayMenuItemMainIcon.Name, DisplayMenuItemMainIcon.Checked)
         Catch ex As Exception
             AddError("StockPosition- setting display main icon bar operation failed.|" & ex.Message)
         End Try
@@ -481,7 +481,7 @@ Partial Public Class MainForm
     Private Sub DisplayMenuItemStockIcon_Click(sender As Object, e As EventArgs) Handles DisplayMenuItemStockIcon.Click
         Try
             DisplayMenuItemStockIcon.Checked = Not DisplayMenuItemStockIcon.Checked
-            SetPreferences(DisplayMenuItemStockIcon.Name.ToString(), DisplayMenuItemStockIcon.Checked)
+            SetPreferences(DisplayMenuItemStockIcon.Name, DisplayMenuItemStockIcon.Checked)
         Catch ex As Exception
             AddError("StockPosition- setting display category icon bar operation failed.|" & ex.Message)
         End Try
