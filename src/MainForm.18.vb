@@ -136,23 +136,23 @@ Partial Public Class MainForm
                 ' A missing or empty import result adds nothing.
                 If theImportDialog.theDataResult Is Nothing Then Exit Sub
                 If theImportDialog.theDataResult.Rows.Count <= 0 Then Exit Sub
-                Dim theRow As Integer = 0
+                Dim theRowIndex As Integer = 0
                 For Each theRowImported As DataRow In theImportDialog.theDataResult.Rows
-                    theRow = GridViewMgnt.AddRow(DataGridComponentOut, theRowImported)
-                    If theRow >= 0 Then
+                    theRowIndex = GridViewMgnt.AddRow(DataGridComponentOut, theRowImported)
+                    If theRowIndex >= 0 Then
                         ' The Id is blanked, so an imported row never keeps an Id taken from the
                         ' CSV.
-                        DataGridComponentOut.Rows(theRow).Cells(ColOutId.Index).Value = ""
+                        DataGridComponentOut.Rows(theRowIndex).Cells(ColOutId.Index).Value = ""
                         ' A row that fails the check or the database write is taken out of the
                         ' grid again and only logged. The loop carries on with the next row.
-                        If CheckOutputComponentRow(DataGridComponentOut.Rows(theRow), True) Then
-                            If Not SetOutputComponentToDB(DataGridComponentOut.Rows(theRow),
+                        If CheckOutputComponentRow(DataGridComponentOut.Rows(theRowIndex), True) Then
+                            If Not SetOutputComponentToDB(DataGridComponentOut.Rows(theRowIndex),
                                                           TreeViewData.SelectedNode.Tag.ToString) Then
-                                DataGridComponentOut.Rows.Remove(DataGridComponentOut.Rows(theRow))
+                                DataGridComponentOut.Rows.Remove(DataGridComponentOut.Rows(theRowIndex))
                                 LogIt("Remove imported record of Output Table: adding database operation failed.")
                             End If
                         Else
-                            DataGridComponentOut.Rows.Remove(DataGridComponentOut.Rows(theRow))
+                            DataGridComponentOut.Rows.Remove(DataGridComponentOut.Rows(theRowIndex))
                             LogIt("Remove imported record of Output Table: content check does not valid it.")
                         End If
                     End If
@@ -515,10 +515,10 @@ Partial Public Class MainForm
         Try
             Dim mInSum As Decimal = If(theInSum < 0, GridViewMgnt.SumDecOfDGVcolumun(DataGridComponentIn, ColCostIn.Index), theInSum)
 
-            Dim mSum As Decimal = If(theOutSum < 0, GridViewMgnt.SumDecOfDGVcolumun(DataGridComponentOut, ColCostOut.Index), theOutSum)
+            Dim mOutSum As Decimal = If(theOutSum < 0, GridViewMgnt.SumDecOfDGVcolumun(DataGridComponentOut, ColCostOut.Index), theOutSum)
             ' Residual is outputs minus inputs, and margin is residual over inputs. Example:
             ' inputs 200, outputs 250 give residual 50 and margin 25%.
-            Dim mResidual As Decimal = mSum - mInSum
+            Dim mResidual As Decimal = mOutSum - mInSum
 
             LabelComponentResidualOut.Text = FormatCurrency(mResidual)
             LabelComponentResidualOut.ForeColor = If(mResidual < 0, Color.Red, Color.Blue)
