@@ -49,7 +49,7 @@ Partial Public Class MainForm
             theRecord.Add(ColCreated, theRow.Cells(ColCreatedOut.Index).Value.ToString)
             theRecord.Add(ColChanged, theRow.Cells(ColChangedOut.Index).Value.ToString)
             theRecord.Add(ComponentID, idMainComponent)
-            If theRow.Cells(ColInId.Index).Value IsNot Nothing Then idCpn = theRow.Cells(ColInId.Index).Value.ToString
+            If theRow.Cells(ColOutId.Index).Value IsNot Nothing Then idCpn = theRow.Cells(ColOutId.Index).Value.ToString
             ' An empty or blank id means the row has no database record yet, so it is inserted.
             ' Otherwise it is only a candidate for an update.
             If Len(idCpn.Trim) <= 0 Then
