@@ -19,67 +19,67 @@ Partial Public Class MainForm
     ''' Maps the display names offered for the barcode type to library values. A name that matches
     ''' no Case returns the default value (Nothing), which DisplayBarCode treats as "no type".
     ''' </summary>
-    Private Function GetBarCodeType(theTypeOf As String) As aType
+    Private Function GetBarCodeType(theTypeOf As String) As TYPE
 
-        Dim theResult As aType = Nothing
+        Dim theResult As TYPE = Nothing
 
         Try
 
             Select Case theTypeOf
                 Case "UPC-A"
-                    theResult = aType.UPCA
+                    theResult = TYPE.UPCA
                 Case "UPC-E"
-                    theResult = aType.UPCE
+                    theResult = TYPE.UPCE
                 Case "UPC 2 Digit Ext."
-                    theResult = aType.UPC_SUPPLEMENTAL_2DIGIT
+                    theResult = TYPE.UPC_SUPPLEMENTAL_2DIGIT
                 Case "UPC 5 Digit Ext."
-                    theResult = aType.UPC_SUPPLEMENTAL_5DIGIT
+                    theResult = TYPE.UPC_SUPPLEMENTAL_5DIGIT
                 Case "EAN-13"  ' note：EAN13
-                    theResult = aType.EAN13
+                    theResult = TYPE.EAN13
                 Case "JAN-13"
-                    theResult = aType.JAN13
+                    theResult = TYPE.JAN13
                 Case "EAN-8"   ' note：EAN8
-                    theResult = aType.EAN8
+                    theResult = TYPE.EAN8
                 Case "ITF-14"
-                    theResult = aType.ITF14
+                    theResult = TYPE.ITF14
                 Case "Codabar"
-                    theResult = aType.CODABAR
+                    theResult = TYPE.CODABAR
                 Case "PostNet"
-                    theResult = aType.PostNet
+                    theResult = TYPE.PostNet
                 Case "Bookland/ISBN"
-                    theResult = aType.BOOKLAND
+                    theResult = TYPE.BOOKLAND
                 Case "Code 11"
-                    theResult = aType.CODE11
+                    theResult = TYPE.CODE11
                 Case "Code 39"
-                    theResult = aType.CODE39
+                    theResult = TYPE.CODE39
                 Case "Code 39 Extended"
-                    theResult = aType.CODE39Extended
+                    theResult = TYPE.CODE39Extended
                 Case "Code 39 Mod 43"
-                    theResult = aType.CODE39_MOD43
+                    theResult = TYPE.CODE39_MOD43
                 Case "Code 93"
-                    theResult = aType.CODE93
+                    theResult = TYPE.CODE93
                 Case "LOGMARS"
-                    theResult = aType.LOGMARS
+                    theResult = TYPE.LOGMARS
                 Case "MSI"
-                    theResult = aType.MSI_Mod10
+                    theResult = TYPE.MSI_Mod10
                 Case "Interleaved 2 of 5"
-                    theResult = aType.Interleaved2of5
+                    theResult = TYPE.Interleaved2of5
                 Case "Standard 2 of 5"
-                    theResult = aType.Standard2of5
+                    theResult = TYPE.Standard2of5
                 Case "Code 128"
-                    theResult = aType.CODE128
+                    theResult = TYPE.CODE128
                 Case "Code 128-A"
-                    theResult = aType.CODE128_A
+                    theResult = TYPE.CODE128_A
                 Case "Code 128-B"
-                    theResult = aType.CODE128_B
+                    theResult = TYPE.CODE128_B
                 Case "Code 128-C"
-                    theResult = aType.CODE128_C
+                    theResult = TYPE.CODE128_C
                 Case "Telepen"
-                    theResult = aType.TELEPEN
+                    theResult = TYPE.TELEPEN
                 Case "FIM"
-                    theResult = aType.FIM
+                    theResult = TYPE.FIM
                 Case "Pharmacode"
-                    theResult = aType.Pharmacode
+                    theResult = TYPE.Pharmacode
             End Select
 
         Catch ex As Exception
@@ -94,7 +94,7 @@ Partial Public Class MainForm
     ''' Returns True only when an image was produced and shown. A type equal to Nothing clears the
     ''' picture and returns False, which is what an unknown name from GetBarCodeType leads to.
     ''' </summary>
-    Private Function DisplayBarCode(Optional aType As aType = Nothing, Optional displayErr As Boolean = True) As Boolean
+    Private Function DisplayBarCode(Optional aType As TYPE = Nothing, Optional displayErr As Boolean = True) As Boolean
 
         Dim theResult As Boolean = False
         Dim theBarCode As Barcode = Nothing

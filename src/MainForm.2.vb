@@ -41,7 +41,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' EAN13 is the default BarcodeLib symbology.
     ''' </summary>
-    Private theType As aType = aType.EAN13
+    Private theType As TYPE = TYPE.EAN13
 
     'Push the download result
     Public Sub PushTheResult(ByVal theFile As String, ByVal thePict As PictureBox)
