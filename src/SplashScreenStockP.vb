@@ -22,7 +22,7 @@ Public NotInheritable Class SplashScreenStockP
 		End Try
 	End Sub
 
-	Private Sub SplashScreenMPW_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+	Private Sub SplashScreenStockP_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 		'Set up the dialog text at runtime according to the application's assembly information
 		Try
 			'Application title
