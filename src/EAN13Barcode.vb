@@ -406,22 +406,22 @@ Public Class EAN13Barcode
             ' from EAN13BarcodePaint.
             Dim theY As Single = 31.65
             Dim theX As Single = 3.61
-            Dim XValue As String = m_BarcodeText
+            Dim theText As String = m_BarcodeText
 
             If ShowCheckSum = True Then
-                XValue += CheckSum.ToString
+                theText += CheckSum.ToString
                 ' The extra check digit widens the text, so the box starts 1.2 units further left.
                 theX -= 1.2
             End If
             Dim theSizeText As SizeF = New SizeF
-            theSizeText = theEvent.Graphics.MeasureString(XValue, theFont)
+            theSizeText = theEvent.Graphics.MeasureString(theText, theFont)
 
             Dim theTextRect As New RectangleF(theX, theY, theSizeText.Width, theSizeText.Height)
 
             Dim theTextFormat As StringFormat = New StringFormat()
             theTextFormat.Alignment = StringAlignment.Center
 
-            theEvent.Graphics.DrawString(XValue, theFont, theBrush, theTextRect, theTextFormat)
+            theEvent.Graphics.DrawString(theText, theFont, theBrush, theTextRect, theTextFormat)
             theTextFormat.Dispose()
             theBrush.Dispose()
             theResult = True
