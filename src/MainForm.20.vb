@@ -48,7 +48,7 @@ Partial Class MainForm
 
 #End Region
 
-#Region "Menu Help"
+#Region "Graph Menu for in / out"
 
     ''' <summary>
     ''' The three incoming choices act as radio items: exactly one is left checked, then the chart
