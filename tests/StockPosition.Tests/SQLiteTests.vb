@@ -13,7 +13,7 @@ Public Class SQLiteTests
         Return Path.Combine(theDir, "stock.db")
     End Function
 
-    ''' <summary>The schema as src/MainForm.4.vb BuildNewDatabase builds it.</summary>
+    ''' <summary>The schema as src/MainForm.DatabaseBuild.vb BuildNewDatabase builds it.</summary>
     Private Shared Function BuildSchema(db As String, Optional pw As String = Nothing) As String
         Dim fk As String = "componentid,TEXT REFERENCES Components(componentid) ON DELETE CASCADE ON UPDATE CASCADE"
         Dim tables As New Dictionary(Of String, String) From {
